@@ -180,7 +180,7 @@ Public Class Main
                 End If
                 Dim DR As DialogResult = IniIp.ShowDialog()
                 If DR <> Windows.Forms.DialogResult.Cancel Then
-                    Dim objReader As New System.IO.StreamReader("Ixvira.ini")
+                    Dim objReader As New System.IO.StreamReader("\Ixvira.ini")
                     Dim Servidor As String
                     Dim SerialCadena As String
                     Servidor = Trim(objReader.ReadLine)

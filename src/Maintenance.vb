@@ -373,6 +373,37 @@ Partial Public Class Maintenance
             GetUpc = Main.ResultStr
         End If
     End Function
+    ''' <summary>
+    ''' Empties the item on screen. TextBox1 goes first, so the TextChanged handlers see no item;
+    ''' TextBox30 goes last, after the fields whose handlers recompute it. Every index slot is
+    ''' set back to "0", where Checkfield and SaveLog stop.
+    ''' </summary>
+    Public Sub Clear()
+        Dim i As Integer
+        TextBox1.Text = ""
+        For Each box As Control In New Control() {TextBox14, DescripT, TextBox2, TextBox7, TextBox3, TextBox4, TextBox6, TextBox5, _
+            TextBox23, TextBox20, TextBox26, TextBox9, TextBox8, TextBox11, TextBox18, TextBox19, TextBox21, TextBox22, _
+            TextBox24, TextBox10, TextBox12, TextBox13, TextBox27, TextBox28, TextBox29, TextBox34, TextBox35, TextBox25, _
+            TextBox36, TextBox30, GPN, OldSku, IDIT, Label51, Label38, Label6, Label8, Label42, Label46, Label47, Label50, _
+            Label55, Button2}
+            box.Text = ""
+        Next
+        For Each check As CheckBox In New CheckBox() {CheckBox1, CheckBox2, CheckBox3, CheckBox4, CheckBox5, CheckBox6, CheckBox7, CheckBox8, CheckBox9}
+            check.Checked = False
+        Next
+        cbstr = -2
+        ComboBox3.SelectedIndex = -1
+        ComboBox3.Visible = False
+        ComboBox4.SelectedIndex = -1
+        ReDim index(19, 2)
+        For i = 0 To 19
+            index(i, 0) = "0"
+        Next
+        newitem = False
+        wasscanned = False
+        Save.Enabled = False
+        Spooler.Enabled = False
+    End Sub
 #Region "Private Variables"
     Private wasscanned As Boolean
     Private cbstr As Integer

@@ -260,7 +260,7 @@ Public Class Orders
     ''' returned unchanged. A 7-character input drops its last digit, and an 8-character input drops
     ''' its first and last digits.
     ''' </summary>
-    Public Function UPCE2A(ByVal UPCE As String) As String
+    Public Shared Function UPCE2A(ByVal UPCE As String) As String
 
         If IsNumeric(UPCE) = False Then
             UPCE2A = UPCE
@@ -349,7 +349,7 @@ Public Class Orders
     ''' Returns 11 or 12 characters without the check digit, or "" after showing a message for input
     ''' under 6 characters.
     ''' </summary>
-    Public Function UPCCK(ByVal str As String) As String
+    Public Shared Function UPCCK(ByVal str As String) As String
 
         UPCCK = ""
         str = Replace(str, vbCr, "")
@@ -398,7 +398,7 @@ Public Class Orders
     ''' Input without a decimal point is read as cents: "1299" gives "12.99", while "12.5" gives
     ''' "12.50". Non-numeric input gives "0.00".
     ''' </summary>
-    Public Function Decvalid(ByVal str As String) As String
+    Public Shared Function Decvalid(ByVal str As String) As String
         Dim dfield As Integer
 
         Decvalid = "0.00"
