@@ -1,7 +1,8 @@
 #!/usr/bin/env bash
 # Builds everything and runs all tests under Mono, on an X display of its own (Xvfb with a window
 # manager, so that forms are activated), with the stand-ins the tests need started first and
-# stopped after. The SQL Server stand-in gets a new database with the sample data each run.
+# stopped after. The SQL Server stand-in gets a new database with the sample data each run; the
+# catalog's host name is mapped to this machine in /etc/hosts.
 set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
@@ -19,6 +20,14 @@ matchbox-window-manager -use_titlebar no >/dev/null 2>&1 &
 pids+=($!)
 dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll "$work/OnPoint.db" src/OnPoint.sql stubs/SqlServer/sample.sql > "$work/sqlserver.log" 2>&1 &
 pids+=($!)
-for _ in $(seq 50); do grep -q "stand-in on" "$work/sqlserver.log" && break; sleep 0.2; done
-grep -q "stand-in on" "$work/sqlserver.log" || { cat "$work/sqlserver.log"; exit 1; }
+export PRINTED_LABEL="$work/label.txt"
+dotnet stubs/LabelPrinter/bin/Debug/net10.0/LabelPrinter.dll "$PRINTED_LABEL" > "$work/printer.log" 2>&1 &
+pids+=($!)
+dotnet stubs/Catalog/bin/Debug/net10.0/Catalog.dll stubs/Catalog/catalog.txt > "$work/catalog.log" 2>&1 &
+pids+=($!)
+grep -q "www.productcatalog.example" /etc/hosts || echo "127.0.0.1 www.productcatalog.example" >> /etc/hosts
+for log in sqlserver printer catalog; do
+  for _ in $(seq 50); do grep -q "stand-in on" "$work/$log.log" && break; sleep 0.2; done
+  grep -q "stand-in on" "$work/$log.log" || { cat "$work/$log.log"; exit 1; }
+done
 dotnet test RalneMex.slnx --no-build -nologo

@@ -162,7 +162,7 @@ Partial Public Class Maintenance
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
-        ' Zebra and DATAMAX are handed this form through HWND before Print. An unmatched type
+        ' Each printer is handed this form through HWND before Print. An unmatched type
         ' prints nothing, and focus still returns to the UPC box.
         Select Case PrinterSel.type
             Case 1
@@ -177,6 +177,8 @@ Partial Public Class Maintenance
 
             Case 3
                 Dim oPrinter As New OCOM
+                oPrinter.HWND = Me
+                oPrinter.Print()
 
         End Select
         TextBox1.Focus()

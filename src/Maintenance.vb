@@ -38,8 +38,9 @@ Partial Public Class Maintenance
                     ' Non-numeric input is replaced by the UPC picked in GetUpc's list. If nothing
                     ' is picked, it becomes "".
                     If IsNumeric(TextBox1.Text) = False Then
+                        strcode = TextBox1.Text
                         TextBox1.Text = ""
-                        TextBox1.Text = GetUpc(TextBox1.Text)
+                        TextBox1.Text = GetUpc(strcode)
                     End If
                     ' Codes starting with "2" keep the five characters after the first, behind
                     ' "200000". For example "21234567890" becomes "20000012345".
@@ -373,19 +374,36 @@ Partial Public Class Maintenance
             GetUpc = Main.ResultStr
         End If
     End Function
+    Private Sub Maintenance_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        fecha = GetDate()
+        normalmatrix = New Collection
+        Clear()
+        LoadDepart()
+        ToolBar1_ButtonClick(ToolBar1, New ToolBarButtonClickEventArgs(Tool1))
+    End Sub
+
+    Private Sub Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Save.Click
+        SaveOpt()
+    End Sub
+
     ''' <summary>
-    ''' Empties the item on screen. TextBox1 goes first, so the TextChanged handlers see no item;
-    ''' TextBox30 goes last, after the fields whose handlers recompute it. Every index slot is
-    ''' set back to "0", where Checkfield and SaveLog stop.
+    ''' Empties the item on screen: its fields go back to the form's own values, numbers to 0 and
+    ''' prices to 0.00 (Stock cancels leaving it blank). TextBox1 goes first, so the TextChanged
+    ''' handlers see no item; TextBox30 goes last, after the fields whose handlers recompute it.
+    ''' Every index slot is set back to "0", where Checkfield and SaveLog stop.
     ''' </summary>
     Public Sub Clear()
         Dim i As Integer
         TextBox1.Text = ""
-        For Each box As Control In New Control() {TextBox14, DescripT, TextBox2, TextBox7, TextBox3, TextBox4, TextBox6, TextBox5, _
-            TextBox23, TextBox20, TextBox26, TextBox9, TextBox8, TextBox11, TextBox18, TextBox19, TextBox21, TextBox22, _
-            TextBox24, TextBox10, TextBox12, TextBox13, TextBox27, TextBox28, TextBox29, TextBox34, TextBox35, TextBox25, _
-            TextBox36, TextBox30, GPN, OldSku, IDIT, Label51, Label38, Label6, Label8, Label42, Label46, Label47, Label50, _
-            Label55, Button2}
+        For Each box As Control In New Control() {TextBox2, TextBox3, TextBox6, TextBox9, TextBox11, TextBox18, TextBox19, TextBox21, TextBox22, TextBox34, TextBox35, Label6}
+            box.Text = "0"
+        Next
+        For Each box As Control In New Control() {TextBox7, TextBox4, TextBox5, TextBox8, Label8, Label38}
+            box.Text = "0.00"
+        Next
+        For Each box As Control In New Control() {TextBox14, DescripT, TextBox23, TextBox20, TextBox26, TextBox24, TextBox10, TextBox12, _
+            TextBox13, TextBox27, TextBox28, TextBox29, TextBox25, TextBox36, TextBox30, GPN, OldSku, IDIT, Label51, Label42, Label46, _
+            Label47, Label50, Label55, Button2}
             box.Text = ""
         Next
         For Each check As CheckBox In New CheckBox() {CheckBox1, CheckBox2, CheckBox3, CheckBox4, CheckBox5, CheckBox6, CheckBox7, CheckBox8, CheckBox9}

@@ -157,7 +157,7 @@ Public Class OCOM
 
     End Sub
     Public Sub BluetoothC()
-
+        HWND.BluetoothC(plabel())
     End Sub
 
 End Class

@@ -45,19 +45,45 @@ Public Class SelectBox
     Private Sub SelectBox_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ini = True
     End Sub
+    ''' <summary>
+    ''' Runs sqlres and shows the columns Field(i), LField(i) wide.
+    ''' </summary>
     Public Sub LoadData()
 
         Dim i As Integer
         Dim x As Integer = 0
         i = 0
+        Dim table As New DataTable("items")
+        Dim style As New DataGridTableStyle
+        Using conn As New SqlConnection(ServerConnection)
+            Try
+                Dim adapter As New SqlDataAdapter(sqlres, conn)
+                adapter.Fill(table)
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
+        End Using
+        style.MappingName = table.TableName
+        For i = 0 To 10
+            If Len(Field(i)) > 0 Then
+                Dim column As New DataGridTextBoxColumn
+                column.MappingName = Field(i)
+                column.HeaderText = Field(i)
+                column.Width = LField(i)
+                style.GridColumnStyles.Add(column)
+            End If
+        Next
+        Data1.TableStyles.Clear()
+        Data1.TableStyles.Add(style)
+        Data1.DataSource = table
     End Sub
 
-    Private Sub Data1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Data1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Data1.Click
         asigna(False)
         Me.Dispose()
     End Sub
 
-    Private Sub Data1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Data1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Data1.KeyDown
         If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.F9 Then
             asigna(True)
             Close()
