@@ -80,6 +80,7 @@ Public Class SelectBox
 
     Private Sub Data1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Data1.Click
         asigna(False)
+        Close()
         Me.Dispose()
     End Sub
 

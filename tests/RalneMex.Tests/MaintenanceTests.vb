@@ -79,18 +79,18 @@ Public Class MaintenanceTests
         Using user As New Clerk
             user.On(Of Maintenance)(Sub(f)
                                         Scan(f, "CORN")
-                                        brought = f.TextBox1.Text & " " & f.DescripT.Text
+                                        brought = f.Enabled & " " & f.TextBox1.Text & " " & f.DescripT.Text
                                         f.Close()
                                     End Sub)
             user.On(Of SelectBox)(Sub(f)
                                       listed = f.Data1.BindingContext(f.Data1.DataSource).Count
                                       f.Data1.CurrentRowIndex = 1
-                                      GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.Data1, {New KeyEventArgs(Keys.Enter)})
+                                      GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.Data1, {EventArgs.Empty})
                                   End Sub)
             Open()
         End Using
         Assert.Equal(2, listed)
-        Assert.Equal("07078400051 CORN TORTILLAS", brought)
+        Assert.Equal("True 07078400051 CORN TORTILLAS", brought)
     End Sub
 
     <Fact>

@@ -115,6 +115,8 @@ Friend Class Clerk
         ElseIf (DateTime.Now - waiting).TotalSeconds > 10 Then
             waiting = DateTime.Now
             faults.Add(front.Text & " " & front.GetType().Name & " " & Message(front) & " after " & String.Join(" | ", Messages))
+            ' A form left disabled takes no Close.
+            front.Enabled = True
             front.Close()
         End If
     End Sub
