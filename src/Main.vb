@@ -119,6 +119,7 @@ Public Class Main
             NetWork.Enabled = True
             MMMaintenance.Enabled = False
             MMPURCHASING.Enabled = False
+            MenuOrders.Enabled = False
             MMStickers.Enabled = False
             MMPROMOTIONS.Enabled = False
             MMRemoveItems.Enabled = False

@@ -24,7 +24,7 @@ Public Class DatabaseTests
         Assert.Equal("JOHN DOE", main.StatusBar1.Text)
         Assert.True(main.MMPURCHASING.Enabled And main.MMStickers.Enabled And main.MMPROMOTIONS.Enabled)
         main.MenuItem6.PerformClick()
-        Assert.False(main.MMMaintenance.Enabled)
+        Assert.False(main.MMMaintenance.Enabled Or main.MenuOrders.Enabled)
 
         ' An id card logs in without a password; group2 "10000000" allows Maintenance alone.
         Using user As New Clerk
