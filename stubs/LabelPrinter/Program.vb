@@ -32,7 +32,11 @@ Public Module Program
                         received.Write(Encoding.ASCII.GetBytes(text.Substring(text.IndexOf(vbLf) + 1)), 0, text.Length - text.IndexOf(vbLf) - 1)
                     End If
                 Loop
-                If received.Length > 0 Then File.WriteAllBytes(args(0), received.ToArray())
+                ' Written beside the label file and moved over it, so that the label file only ever appears whole.
+                If received.Length > 0 Then
+                    File.WriteAllBytes(args(0) & ".part", received.ToArray())
+                    File.Move(args(0) & ".part", args(0), True)
+                End If
             End Using
         Loop
     End Sub
