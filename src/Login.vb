@@ -112,7 +112,7 @@ Public Class Login
     End Sub
 
     Private Sub PasswordTextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PasswordTextBox.KeyDown
-        If e.KeyCode = 13 Or e.KeyCode = 121 Then
+        If e.KeyCode = 121 Then
             If Len(UsernameTextBox.Text) = 0 Then
                 UsernameTextBox.Focus()
 

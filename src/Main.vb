@@ -181,7 +181,7 @@ Public Class Main
                 End If
                 Dim DR As DialogResult = IniIp.ShowDialog()
                 If DR <> Windows.Forms.DialogResult.Cancel Then
-                    Dim objReader As New System.IO.StreamReader("\Ixvira.ini")
+                    Using objReader As New System.IO.StreamReader("\Ixvira.ini")
                     Dim Servidor As String
                     Dim SerialCadena As String
                     Servidor = Trim(objReader.ReadLine)
@@ -198,6 +198,7 @@ Public Class Main
                     TypeLabel = Trim(objReader.ReadLine)
                     objReader.Close()
                     ServerConnection = "Data Source=" & Servidor & ",39875;Initial Catalog=OnPoint;Persist Security Info=True;User ID=opuser;Password=YOUR_PASSWORD;"
+                    End Using
                 Else
                     Return
                 End If

@@ -328,7 +328,7 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        If Asc(e.KeyChar) = 13 Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = 13 Then
 
             ' Pressing Enter again on an unchanged code does not reload the item.
             If oldupc = TextBox1.Text Then Exit Sub
@@ -352,7 +352,7 @@ Partial Public Class Maintenance
         Call Me.Keycode(e.KeyCode, Me.DescripT.TabIndex)
     End Sub
     Private Sub TextBox14_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox14.KeyPress
-        If Asc(e.KeyChar) = 13 Or Asc(e.KeyChar) = 121 Then Call Me.Keycode(13, Me.TextBox14.TabIndex)
+        If Asc(e.KeyChar) = 13 Then Call Me.Keycode(13, Me.TextBox14.TabIndex)
     End Sub
 
     Private Sub DescripT_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles DescripT.KeyPress
@@ -388,7 +388,7 @@ Partial Public Class Maintenance
 
     End Sub
     Private Sub CheckBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox1.KeyPress
-        If Asc(e.KeyChar) = 13 Or Asc(e.KeyChar) = 121 Then Call Me.Keycode(13, Me.CheckBox1.TabIndex)
+        If Asc(e.KeyChar) = 13 Then Call Me.Keycode(13, Me.CheckBox1.TabIndex)
     End Sub
     Private Sub CheckBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox1.LostFocus
         CheckBox1.BackColor = System.Drawing.SystemColors.Control
@@ -415,9 +415,7 @@ Partial Public Class Maintenance
     End Sub
     Private Sub ComboBox3_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ComboBox3.KeyDown
         If e.KeyCode = Keys.PageUp Then cbstr = ComboBox3.SelectedIndex
-        ' Uses the same fixed position as ComboBox2, so Enter from the tax-level list also goes to
-        ' CheckBox1.
-        Call Me.Keycode(e.KeyCode, 4)
+        Call Me.Keycode(e.KeyCode, Me.ComboBox3.TabIndex)
     End Sub
     Private Sub ComboBox3_SelectedIndexChanged1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox3.SelectedIndexChanged
         If cbstr > -2 Then ComboBox3.SelectedIndex = cbstr

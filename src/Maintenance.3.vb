@@ -92,10 +92,10 @@ Partial Public Class Maintenance
             com.Parameters.AddWithValue("@casesize", ComboBox4.Text)
 
 
-            ' When checked, the selected tax entry's text goes straight into the SQL; unchecked
+            ' When checked, the tax level shown goes into the SQL, 0 when none is shown; unchecked
             ' always stores 0.
             If CheckBox1.Checked Then
-                SqlCommand = SqlCommand & ",Tax =" & CStr(ComboBox3.SelectedItem)
+                SqlCommand = SqlCommand & ",Tax =" & Val(ComboBox3.Text)
             Else
                 SqlCommand = SqlCommand & ",Tax =0"
             End If
@@ -150,6 +150,7 @@ Partial Public Class Maintenance
 
         Catch e
             MsgBox(e.Message)
+            exito = False
         End Try
         sqlConn.Dispose()
         If exito Then
@@ -196,7 +197,7 @@ Partial Public Class Maintenance
                 UnitPriceC = price / size * 16
                 labelout = "PER POUND"
             Case "LT" 'LT
-                UnitPriceC = price / size * 4
+                UnitPriceC = price / size * 0.946
                 labelout = "PER QUART"
             Case "LB" 'LB
                 UnitPriceC = price / size
@@ -208,10 +209,10 @@ Partial Public Class Maintenance
                 UnitPriceC = price / size * 100
                 labelout = "PER 100CT"
             Case "KG" 'KG
-                UnitPriceC = price / size * 2.2
+                UnitPriceC = price / size / 2.2
                 labelout = "PER POUND"
             Case "GR" 'GR
-                UnitPriceC = price / size * 32
+                UnitPriceC = price / size * 453.6
                 labelout = "PER POUND"
             Case "EA" 'EA
                 UnitPriceC = price / size * 100
@@ -399,6 +400,7 @@ Partial Public Class Maintenance
         Catch connecterror As Net.Sockets.SocketException
             MsgBox("SERVER IS NOT AVAILABLE")
         End Try
+        socket.Close()
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
 
@@ -478,8 +480,8 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub CheckBox3_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox3.KeyPress
-        ' Asc 13 (Enter) and 121 ("y") are both passed on as Enter.
-        If Asc(e.KeyChar) = 13 Or Asc(e.KeyChar) = 121 Then Keycode(13, CheckBox3.TabIndex)
+        ' Asc 13 (Enter) is passed on as Enter.
+        If Asc(e.KeyChar) = 13 Then Keycode(13, CheckBox3.TabIndex)
     End Sub
 
     Private Sub CheckBox3_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox3.LostFocus
@@ -495,7 +497,7 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub CheckBox6_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox6.KeyPress
-        If Asc(e.KeyChar) = 13 Or Asc(e.KeyChar) = 121 Then Keycode(13, CheckBox6.TabIndex)
+        If Asc(e.KeyChar) = 13 Then Keycode(13, CheckBox6.TabIndex)
     End Sub
 
     Private Sub CheckBox6_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox6.LostFocus

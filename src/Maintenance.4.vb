@@ -23,9 +23,9 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub CheckBox2_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox2.KeyPress
-		' Only Enter and a lowercase "y" count as Enter; "Y" does not. Enter also raises KeyDown
-		' with Keys.Enter, which is 13, so Keycode receives 13 from both handlers.
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, CheckBox2.TabIndex)
+		' Enter also raises KeyDown with Keys.Enter, which is 13, so Keycode receives 13 from both
+		' handlers.
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, CheckBox2.TabIndex)
 	End Sub
     Private Sub CheckBox2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.LostFocus
         CheckBox2.BackColor = System.Drawing.SystemColors.Control
@@ -37,13 +37,13 @@ Partial Public Class Maintenance
 
     Private Sub TextBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox2.KeyDown
         ' With TextBox1 empty, KeyDown keys from this field are not passed to Keycode, though
-        ' Enter and "y" still are through KeyPress.
+        ' Enter still is through KeyPress.
         If Len(TextBox1.Text) = 0 Then Exit Sub
         Keycode(e.KeyCode, TextBox2.TabIndex)
     End Sub
 
     Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2.KeyPress
-        If Asc(e.KeyChar) = 13 Or Asc(e.KeyChar) = Asc("y") Then Keycode(13, TextBox2.TabIndex)
+        If Asc(e.KeyChar) = 13 Then Keycode(13, TextBox2.TabIndex)
     End Sub
 
     Private Sub TextBox2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox2.LostFocus
@@ -60,7 +60,6 @@ Partial Public Class Maintenance
         ' Here oldvalue follows every text change, whereas the other fields set it only when they
         ' are entered.
         oldvalue = TextBox2.Text
-        TextBox2.Select(0, Len(TextBox2.Text))
         Label6.Text = TextBox2.Text
     End Sub
 
@@ -113,7 +112,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox23_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox23.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, TextBox23.TabIndex)
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox23.TabIndex)
 	End Sub
 	
     Private Sub TextBox23_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox23.TextChanged
@@ -165,7 +164,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox20_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox20.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, TextBox20.TabIndex)
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox20.TabIndex)
 	End Sub
 	
     Private Sub TextBox20_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles TextBox20.Validating
@@ -185,9 +184,9 @@ Partial Public Class Maintenance
                 TextBox20.Focus()
                 Exit Sub
             End If
-            ' An end date earlier than the start is cleared and focus stays here; an equal date is
-            ' accepted.
-            If CDate(TextBox20.Text) < CDate(TextBox23.Text) Then
+            ' An end date earlier than the start is cleared and focus stays here; an equal date, or
+            ' a start that is no date, is accepted.
+            If IsDate(TextBox23.Text) AndAlso CDate(TextBox20.Text) < CDate(TextBox23.Text) Then
                 TextBox20.Text = ""
                 TextBox20.Focus()
             Else
@@ -205,7 +204,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox26_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox26.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, TextBox26.TabIndex)
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox26.TabIndex)
 	End Sub
 	
     Private Sub TextBox26_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles TextBox26.Validating
@@ -232,7 +231,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox9_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox9.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, TextBox9.TabIndex)
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox9.TabIndex)
 	End Sub
 	
     ''' <summary>
@@ -251,7 +250,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox8_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox8.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, TextBox8.TabIndex)
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox8.TabIndex)
 	End Sub
 	
     Private Sub TextBox8_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles TextBox8.Validating
@@ -267,7 +266,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox11_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox11.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, TextBox11.TabIndex)
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox11.TabIndex)
 	End Sub
 	
     Private Sub TextBox11_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles TextBox11.Validating
@@ -286,7 +285,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox18_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox18.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, TextBox18.TabIndex)
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox18.TabIndex)
 	End Sub
 	
     Private Sub TextBox18_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox18.LostFocus
@@ -311,7 +310,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox21_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox21.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, TextBox21.TabIndex)
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox21.TabIndex)
 	End Sub
 	
     Private Sub TextBox21_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles TextBox21.Validating
@@ -327,7 +326,7 @@ Partial Public Class Maintenance
 	End Sub
 
     Private Sub TextBox19_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox19.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, TextBox19.TabIndex)
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox19.TabIndex)
 	End Sub
 	
     Private Sub TextBox19_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox19.LostFocus
@@ -404,7 +403,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox12_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox12.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, TextBox12.TabIndex)
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox12.TabIndex)
 	End Sub
 	
     Private Sub TextBox12_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox12.TextChanged
@@ -429,7 +428,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox27_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox27.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, TextBox27.TabIndex)
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox27.TabIndex)
 	End Sub
 	
 	''' <summary>
@@ -454,8 +453,12 @@ Partial Public Class Maintenance
 			' below.
 			If Val(TextBox28.Text) > 0 Then
 				TextBox29.Text = Format(Val(TextBox27.Text) / Val(TextBox28.Text), "####0.00")
-				_value = (Val(TextBox7.Text) / Val(TextBox2.Text))
-				TextBox30.Text = Format((_value - Val(TextBox29.Text)) / _value * 100, "####0.00")
+				If Val(TextBox7.Text) = 0 Or Val(TextBox2.Text) = 0 Then
+					TextBox30.Text = "0.00"
+				Else
+					_value = (Val(TextBox7.Text) / Val(TextBox2.Text))
+					TextBox30.Text = Format((_value - Val(TextBox29.Text)) / _value * 100, "####0.00")
+				End If
 			End If
 		End If
 		Save.Enabled = True
@@ -475,7 +478,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox28_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox28.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, TextBox28.TabIndex)
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox28.TabIndex)
 	End Sub
 	
 	''' <summary>
@@ -507,7 +510,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox29_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox29.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Or Asc(eventArgs.KeyChar) = Asc("y") Then Keycode(13, TextBox29.TabIndex)
+		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox29.TabIndex)
 	End Sub
 	
 	''' <summary>
@@ -518,9 +521,9 @@ Partial Public Class Maintenance
 		If isload Then Exit Sub
 		Dim _value As Double
 		isload = True
-		' A zero TextBox7 would make the base zero and the percentage 0/0, so the percentage is
-		' set to 0.00 instead.
-		If Val(TextBox7.Text) = 0 Then
+		' A zero TextBox7 or TextBox2 would make the base zero or infinite and the percentage
+		' NaN, so the percentage is set to 0.00 instead.
+		If Val(TextBox7.Text) = 0 Or Val(TextBox2.Text) = 0 Then
 			TextBox30.Text = "0.00"
 		Else
 			_value = (Val(TextBox7.Text) / Val(TextBox2.Text))

@@ -12,11 +12,9 @@ Partial Public Class Maintenance
     Dim oldvalue As String
 
     Private Sub TextBox30_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox30.KeyPress
-        ' Enter (13) or a lowercase "y" (121) moves on to the next field. An uppercase "Y" is not
-        ' treated this way.
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
-            ' The KeyPress path always passes 13, whatever key was pressed, so KeyCode handles it
-            ' the same as Enter.
+        ' Enter (13) moves on to the next field.
+        If Asc(e.KeyChar) = Keys.Return Then
+            ' The KeyPress path passes 13, so KeyCode handles it the same as Enter.
             KeyCode(13, TextBox30.TabIndex)
         End If
     End Sub
@@ -70,8 +68,8 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub TextBox25_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox25.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
-            Keycode(13, TextBox14.TabIndex)
+        If Asc(e.KeyChar) = Keys.Return Then
+            Keycode(13, TextBox25.TabIndex)
         End If
     End Sub
 
@@ -97,7 +95,7 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub CheckBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox4.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             Keycode(13, CheckBox4.TabIndex)
         End If
     End Sub
@@ -112,7 +110,7 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub CheckBox8_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox8.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             Keycode(13, CheckBox8.TabIndex)
         End If
     End Sub
@@ -131,7 +129,7 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub CheckBox5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox5.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             Keycode(13, CheckBox5.TabIndex)
         End If
     End Sub
@@ -151,7 +149,7 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub CheckBox9_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox9.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             Keycode(13, CheckBox9.TabIndex)
         End If
     End Sub
@@ -170,7 +168,7 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub CheckBox7_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox7.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             Keycode(13, CheckBox7.TabIndex)
         End If
     End Sub
@@ -187,11 +185,11 @@ Partial Public Class Maintenance
         TextBox22.Select(0, Len(TextBox22.Text))
     End Sub
     Private Sub TextBox22_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox22.KeyDown
-        keycode(e.keycode, TextBox2.TabIndex)
+        keycode(e.keycode, TextBox22.TabIndex)
     End Sub
 
     Private Sub TextBox22_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox22.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             Keycode(13, TextBox22.TabIndex)
         End If
     End Sub
@@ -202,7 +200,7 @@ Partial Public Class Maintenance
         If Not IsNumeric(TextBox22.Text) Then TextBox22.Text = "0"
     End Sub
     Private Sub TextBox3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox3.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             Keycode(13, TextBox3.TabIndex)
         End If
     End Sub
@@ -225,7 +223,7 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub TextBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             Keycode(13, TextBox4.TabIndex)
         End If
     End Sub
@@ -242,7 +240,7 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub TextBox5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             Keycode(13, TextBox5.TabIndex)
         End If
     End Sub
@@ -253,7 +251,7 @@ Partial Public Class Maintenance
         TextBox5.Text = Decvalid(TextBox5.Text)
     End Sub
     Private Sub TextBox6_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox6.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             Keycode(13, TextBox6.TabIndex)
         End If
     End Sub
@@ -264,7 +262,7 @@ Partial Public Class Maintenance
         If Not IsNumeric(TextBox6.Text) Then TextBox6.Text = "0"
     End Sub
     Private Sub TextBox7_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox7.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             Keycode(13, TextBox7.TabIndex)
         End If
     End Sub
@@ -277,36 +275,36 @@ Partial Public Class Maintenance
 
 
     Private Sub TextBox10_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox10.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             keycode(13, TextBox10.TabIndex)
         End If
     End Sub
 
     Private Sub TextBox13_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox13.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             keycode(13, TextBox13.TabIndex)
         End If
     End Sub
 
     Private Sub TextBox24_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox24.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             keycode(13, TextBox24.TabIndex)
         End If
     End Sub
 
 
     Private Sub TextBox34_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox34.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             keycode(13, TextBox34.TabIndex)
         End If
     End Sub
     Private Sub TextBox35_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox35.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             keycode(13, TextBox35.TabIndex)
         End If
     End Sub
     Private Sub TextBox36_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox36.KeyPress
-        If Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             keycode(13, TextBox36.TabIndex)
         End If
     End Sub
@@ -434,8 +432,8 @@ Partial Public Class Maintenance
         Dim writestream As System.Net.Sockets.Socket
         Try
             ' The address in PrinterSel.MAC_IP must parse as an IP address, and the printer is
-            ' reached on TCP port 6101. Only socket errors are caught below and shown as a
-            ' message. A failure to parse the address is not caught here.
+            ' reached on TCP port 6101. Socket errors and an address that does not parse are
+            ' caught below and shown as a message.
             hostadd = IPAddress.Parse(PrinterSel.MAC_IP) : hostep = New IPEndPoint(hostadd, 6101)
             writestream = New System.Net.Sockets.Socket(hostep.AddressFamily, SocketType.Stream, ProtocolType.Tcp)
             writestream.Connect(hostep)
@@ -446,8 +444,8 @@ Partial Public Class Maintenance
                 Dim message As String = "! U1 GETVAR ""appl.name""" + vbNewLine
                 command = ascii.GetBytes(message)
                 writestream.Send(command)
-                ' No receive timeout is set, so this waits until the printer replies or closes the
-                ' connection.
+                ' A printer that does not reply within the receive timeout raises a socket error.
+                writestream.ReceiveTimeout = 5000
                 received = writestream.Receive(returnData)
                 If received > 0 Then
                     ' ASCII encoding turns any character outside 0–127 into "?", so label text
@@ -456,8 +454,9 @@ Partial Public Class Maintenance
                     writestream.Send(command)
                 End If
             End If
-        Catch ex As System.Net.Sockets.SocketException
+        Catch ex As Exception When TypeOf ex Is System.Net.Sockets.SocketException Or TypeOf ex Is FormatException
             MsgBox("SERVER IS DOWN OR YOU HAVE A WRONG IP ADDRESS")
+            If writestream IsNot Nothing Then writestream.Close()
             Exit Sub
         End Try
         writestream.Close()
@@ -469,7 +468,7 @@ Partial Public Class Maintenance
             Dim mybluradio As BluetoothRadio = BluetoothRadio.PrimaryRadio
             ' If the primary radio is powered off, it is switched to Connectable before a client
             ' is made. The check below makes sure a client exists on both branches.
-            If Not IsDBNull(mybluradio) And mybluradio.Mode = RadioMode.PowerOff Then
+            If mybluradio IsNot Nothing AndAlso mybluradio.Mode = RadioMode.PowerOff Then
                 BluetoothRadio.PrimaryRadio.Mode = RadioMode.Connectable
             Else
                 blute = New BluetoothClient
@@ -494,6 +493,7 @@ Partial Public Class Maintenance
             blute.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message)
+            If blute IsNot Nothing Then blute.Dispose()
         End Try
     End Sub
 End Class

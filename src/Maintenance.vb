@@ -208,10 +208,15 @@ Partial Public Class Maintenance
                     End If
 
                     ' A zero margin is always recomputed here, even after the zero-case-cost
-                    ' branch set it to 0.00. A unit cost of 0 therefore yields 100.00.
+                    ' branch set it to 0.00. A unit cost of 0 therefore yields 100.00. With no
+                    ' base price (a zero price or units) the margin is 0.00, not NaN or Infinity.
                     If Val(TextBox30.Text) = 0 Then
-                        i = Val(TextBox7.Text) / Val(TextBox2.Text)
-                        TextBox30.Text = Format(((i - Val(TextBox29.Text)) / i) * 100, "####0.00")
+                        If Val(TextBox7.Text) = 0 Or Val(TextBox2.Text) = 0 Then
+                            TextBox30.Text = "0.00"
+                        Else
+                            i = Val(TextBox7.Text) / Val(TextBox2.Text)
+                            TextBox30.Text = Format(((i - Val(TextBox29.Text)) / i) * 100, "####0.00")
+                        End If
                     End If
                     j = -1
                     ' case_SIZE is matched against the item text. No match sets index -1, which
@@ -223,7 +228,7 @@ Partial Public Class Maintenance
                         End If
                     Next
                     Me.ComboBox4.SelectedIndex = j
-                    j = -1
+                    j = 0
                     For k = 1 To normalmatrix.Count
                         If normalmatrix(k).ToString = Trim(Me.IDIT.Text) Then
                             Me.Label51.Text = normalmatrix(k).ToString
@@ -231,9 +236,10 @@ Partial Public Class Maintenance
                             Exit For
                         End If
                     Next
-                    ' Collection positions start at 1, so the combo index is one less. ComboBox2
-                    ' items and normalmatrix entries are treated as lined up by position, as the
-                    ' insert branches also assume.
+                    ' Collection positions start at 1, so the combo index is one less, and a
+                    ' department that is not in normalmatrix clears the selection. ComboBox2 items
+                    ' and normalmatrix entries are treated as lined up by position, as the insert
+                    ' branches also assume.
                     Me.ComboBox2.SelectedIndex = j - 1
                     Me.Button2.Text = Trim(ComboBox2.Text)
                     Me.Button2.Enabled = True
@@ -263,7 +269,7 @@ Partial Public Class Maintenance
                             cmd.Parameters.AddWithValue("@upc", Trim(TextBox1.Text))
                             cmd.Parameters.AddWithValue("@depid", CStr(normalmatrix(1)))
                             cmd.ExecuteNonQuery()
-                            Me.ComboBox2.SelectedItem = 0
+                            Me.ComboBox2.SelectedIndex = 0
                             ' With TypeApp 10, SearchProd fills the fields. If it yields no
                             ' description, the barcode is restored from frs and the user is sent
                             ' to the description box.
@@ -314,8 +320,15 @@ Partial Public Class Maintenance
                         cmd.Parameters.Clear()
                         cmd.CommandText = "insert items  (upc,depid,Description) values(@upc,'0','')"
                         cmd.Parameters.AddWithValue("@upc", Trim(TextBox1.Text))
-                        cmd.ExecuteNonQuery()
-                        Me.ComboBox2.SelectedItem = 0
+                        Try
+                            cmd.ExecuteNonQuery()
+                        Catch insertError As Exception
+                            MsgBox(insertError.Message)
+                            Windows.Forms.Cursor.Current = Cursors.Default
+                            isload = False
+                            Exit Sub
+                        End Try
+                        Me.ComboBox2.SelectedIndex = 0
                         If TypeApp = 10 Then
                             Dim frs As String
                             frs = TextBox1.Text

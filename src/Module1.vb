@@ -126,8 +126,8 @@ Module Module1
     End Function
     ''' <summary>
     ''' Non-numeric input returns unchanged. Inputs of 12 or more digits lose the last digit only if
-    ''' it validates as a check digit. 6 digits get a leading 0, 7 to 9 digits go through UPCE2A and
-    ''' are cut to 11, and other lengths pass through.
+    ''' it validates as a check digit. 6 digits become the 8-digit UPC-E form, 7 to 9 digits go
+    ''' through UPCE2A and are cut to 11, and other lengths pass through.
     ''' </summary>
     Public Function UPCCK(ByVal str As String) As String
         Dim i As Integer
@@ -152,7 +152,9 @@ Module Module1
             str = Mid(str, 1, Len(str) - Checksum(str))
             strC = str
         Else
-            If Len(str) = 6 Then str = "0" & str
+            ' A bare 6-digit UPC-E gets number system 0 and a check digit placeholder, the 8-digit
+            ' form whose middle six digits UPCE2A expands.
+            If Len(str) = 6 Then str = "0" & str & "0"
             If Len(str) >= 7 Then
                 If Len(str) >= 7 And Len(str) <= 9 Then
                     strC = str

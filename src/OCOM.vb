@@ -132,11 +132,12 @@ Public Class OCOM
             S1.Connect(a2)
             If S1.Connected Then
                 ' The label is sent only after the printer answers this query, and the reply
-                ' content is not checked. Receive blocks until data arrives because no timeout is
-                ' set here.
+                ' content is not checked. A printer that does not answer within the receive
+                ' timeout raises a socket error.
                 Dim T1 As String = "! U1 GETVAR " & Chr(34) & "appl.name" & Chr(34) & vbCrLf
                 cBuf = Charset.GetBytes(T1)
                 S1.Send(cBuf)
+                S1.ReceiveTimeout = 5000
                 nbytes = S1.Receive(rBuf)
                 If nbytes > 0 Then
 
@@ -148,8 +149,9 @@ Public Class OCOM
 
                 End If
             End If
-        Catch ex As SocketException
+        Catch ex As Exception When TypeOf ex Is SocketException Or TypeOf ex Is FormatException
             MsgBox("SERVER IS DOWN OR YOU HAVE A WRONG IP ADDRESS")
+            If S1 IsNot Nothing Then S1.Close()
             Return
         End Try
         S1.Close()

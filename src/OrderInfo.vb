@@ -54,7 +54,9 @@ Public Class OrderInfo
                     SqlCmd.CommandText = "INSERT INTO [OnPoint].[dbo].[Porders] " + _
                         "([OrderDate],[Activo],[PName],[PNote]) " + _
                         "    VALUES ("
-                    SqlCmd.CommandText &= "'" & Today.Date & "'"
+                    ' yyyyMMdd reads the same whatever the server's date format. The insert stays a
+                    ' plain batch, so SCOPE_IDENTITY below still sees its identity.
+                    SqlCmd.CommandText &= "'" & Today.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture) & "'"
                     SqlCmd.CommandText &= ",0"
                     SqlCmd.CommandText &= ",'CREATE FROM HANHELD'"
                     SqlCmd.CommandText &= ",''"
@@ -76,6 +78,7 @@ Public Class OrderInfo
                 ServerConn.Close()
             Catch ex As Exception
                 MsgBox(ex.Message)
+                nresulta = True
             End Try
         End Using
         Return nresulta
@@ -103,11 +106,11 @@ Public Class OrderInfo
 
     Private Sub RecInfoV_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' The caller sets ini to True so the vendor list loads on the first activation only.
-        ' Selecting index 0 needs at least one vendor.
+        ' The first vendor is selected when there is one.
         If ini Then
             ini = False
             filldata()
-            ComboBox1.SelectedIndex = 0
+            If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
         End If
     End Sub
 End Class

@@ -58,10 +58,10 @@ Public Class Orders
                     sqlD = sqlD & "@OrderID"
                     sqlD = sqlD & ",@VendorID"
                     sqlD = sqlD & ",@Description"
-                    sqlD = sqlD & ",'" & Today.Date & "'"
+                    sqlD = sqlD & ",@OrderDate"
                     sqlD = sqlD & ",@UPC"
                     sqlD = sqlD & "," & CASEQTY & ""
-                    sqlD = sqlD & "," & Unit_Cost & ""
+                    sqlD = sqlD & ",@UnitPrice"
                     sqlD = sqlD & ",0"
                     sqlD = sqlD & "," & Unidades & ""
                     sqlD = sqlD & "," & Unidades & ""
@@ -69,7 +69,7 @@ Public Class Orders
                     sqlD = sqlD & ",1"
                     sqlD = sqlD & ",0"
                     sqlD = sqlD & ",0"
-                    sqlD = sqlD & "," & Unit_Cost * Unidades & ""
+                    sqlD = sqlD & ",@TotAmt"
                     sqlD = sqlD & ",0"
                     sqlD = sqlD & ",0"
                     sqlD = sqlD & ",'EA'"
@@ -80,10 +80,14 @@ Public Class Orders
                     myCommand.Parameters.AddWithValue("@VendorID", VendId_001 & "")
                     myCommand.Parameters.AddWithValue("@Description", LblDescription.Text)
                     myCommand.Parameters.AddWithValue("@UPC", Trim(upc1))
+                    myCommand.Parameters.AddWithValue("@OrderDate", Today.Date)
+                    myCommand.Parameters.AddWithValue("@UnitPrice", Unit_Cost)
+                    myCommand.Parameters.AddWithValue("@TotAmt", Unit_Cost * Unidades)
 
                 Else
                     UPCCASE = ""
                     Unit_Cost = 0.0
+                    CASEQTY = 0
 
                     If Mode.Text = "BY CASES" Then
                         ' Vendor numbers ("#") are only searched in product mode, so in case mode
@@ -147,6 +151,7 @@ Public Class Orders
                         FRM_GETUPCW.newitem = True
                         FRM_GETUPCW.FORMFROM = 1
                         FRM_GETUPCW.ShowDialog()
+                        FRM_GETUPCW.Dispose()
                         ' An empty upc1 after the dialog ends the add without inserting. Any other
                         ' value is used as the line's UPC.
                         If upc1 = "" Then
@@ -174,10 +179,10 @@ Public Class Orders
                     sqlD = sqlD & "@OrderID"
                     sqlD = sqlD & ",@VendorID"
                     sqlD = sqlD & ",@Description"
-                    sqlD = sqlD & ",'" & Today.Date & "'"
+                    sqlD = sqlD & ",@OrderDate"
                     sqlD = sqlD & ",@UPC"
                     sqlD = sqlD & "," & CASEQTY & ""
-                    sqlD = sqlD & "," & Unit_Cost & ""
+                    sqlD = sqlD & ",@UnitPrice"
                     sqlD = sqlD & ",0"
                     sqlD = sqlD & "," & Unidades & ""
                     sqlD = sqlD & "," & Unidades & ""
@@ -185,7 +190,7 @@ Public Class Orders
                     sqlD = sqlD & ",1"
                     sqlD = sqlD & ",0"
                     sqlD = sqlD & ",0"
-                    sqlD = sqlD & "," & Unit_Cost * Unidades & ""
+                    sqlD = sqlD & ",@TotAmt"
                     sqlD = sqlD & ",0"
                     sqlD = sqlD & ",0"
                     sqlD = sqlD & ",'EA'"
@@ -197,6 +202,9 @@ Public Class Orders
                     ' Single quotes are stripped from the description before it is stored.
                     myCommand.Parameters.AddWithValue("@Description", LblDescription.Text.Replace("'", ""))
                     myCommand.Parameters.AddWithValue("@UPC", Trim(upc1))
+                    myCommand.Parameters.AddWithValue("@OrderDate", Today.Date)
+                    myCommand.Parameters.AddWithValue("@UnitPrice", Unit_Cost)
+                    myCommand.Parameters.AddWithValue("@TotAmt", Unit_Cost * Unidades)
                     ' Scanned code and mode are remembered so the next identical scan takes the
                     ' repeat branch above.
                     Label2.Text = UPC.Text
@@ -370,8 +378,10 @@ Public Class Orders
             If Len(str) > 13 Then
                 UPCCK = str
             Else
+                ' A bare 6-digit UPC-E gets number system 0 and a check digit placeholder, the
+                ' 8-digit form whose middle six digits UPCE2A expands.
                 If Len(str) = 6 Then
-                    str = "0" & str
+                    str = "0" & str & "0"
                 End If
                 ' 7–8 characters are expanded as UPC-E. A 9-character input passes through
                 ' unchanged because UPCE2A rejects that length. Either way the result is cut to 11
@@ -434,7 +444,7 @@ Public Class Orders
     End Sub
 
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        If Asc(e.KeyChar) = 13 Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = 13 Then
             AddBox()
         End If
     End Sub
@@ -446,7 +456,7 @@ Public Class Orders
     Private Sub UPC_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles UPC.KeyPress
         ' Enter in the code box only moves focus to the quantity box. The add itself starts from
         ' there.
-        If Asc(e.KeyChar) = 13 Or Asc(e.KeyChar) = 121 Then
+        If Asc(e.KeyChar) = 13 Then
             TextBox1.Focus()
         End If
     End Sub

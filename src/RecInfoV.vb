@@ -108,10 +108,10 @@ Public Class RecInfoV
             filldata()
             FillOrders()
             ' filldata cleared the list, so FillOrders above exits early. Setting the index raises
-            ' SelectedIndexChanged, which loads the orders of the first vendor.
-            ComboBox1.SelectedIndex = 0
+            ' SelectedIndexChanged, which loads the orders of the first vendor, when there is one.
+            If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
             TextBox1.Text = ""
-            ComboBox2.SelectedIndex = 0
+            If ComboBox2.Items.Count > 0 Then ComboBox2.SelectedIndex = 0
         End If
     End Sub
     Private Sub FillOrders()

@@ -82,6 +82,7 @@ Public Class Receiving
                     FRM_GETUPCW.FORMFROM = 0
                     upc1 = ""
                     FRM_GETUPCW.ShowDialog()
+                    FRM_GETUPCW.Dispose()
                     If upc1 = "" Then
                         UPC.Text = ""
                         UPC.Focus()

@@ -87,7 +87,7 @@ Public Class RemoveItems
 
     Private Sub UPC_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles UPC.KeyPress
         ' Enter (13) runs the same lookup as F10 in UPC_KeyDown.
-        If Asc(e.KeyChar) = 13 Or Asc(e.KeyChar) = Keys.F10 Then
+        If Asc(e.KeyChar) = 13 Then
             UPC.Text = UPCCK(UPC.Text)
             Using sqlConnection1 As New SqlClient.SqlConnection(ServerConnection)
                 Dim cmd As New SqlClient.SqlCommand("", sqlConnection1)

@@ -117,13 +117,14 @@ Public Class SqlType
     End Sub
 
     ''' <summary>
-    ''' SQLite keeps dates as text: its own form, or what the program wrote, such as "12/15/2026" or
-    ''' "3 /7 /2026". Text that is no date reads as NULL.
+    ''' SQLite keeps dates as text: its own form, or what the program wrote, such as "12/15/2026",
+    ''' "3 /7 /2026" or "20261215". Text that is no date reads as NULL.
     ''' </summary>
     Private Shared Function ToDate(ByVal value As Object) As Object
         Dim d As DateTime
         Dim text As String = Replace(Convert.ToString(value, Globalization.CultureInfo.InvariantCulture), " /", "/")
         If DateTime.TryParse(text, Globalization.CultureInfo.GetCultureInfo("en-US"), Globalization.DateTimeStyles.None, d) Then Return d
+        If DateTime.TryParseExact(text, "yyyyMMdd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, d) Then Return d
         Return DBNull.Value
     End Function
 End Class

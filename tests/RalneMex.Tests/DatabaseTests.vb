@@ -8,10 +8,11 @@ Public Class DatabaseTests
     Public Sub Login_by_initials_id_card_and_MASTERKEY_refusing_a_wrong_password()
         Dim main As Main = StartMain()
         Using user As New Clerk
+            ' Enter in the password box tries the login once.
             user.On(Of Login)(Sub(f)
                                   f.UsernameTextBox.Text = "JD"
                                   f.PasswordTextBox.Text = "4321"
-                                  f.Button1.PerformClick()
+                                  Enter(f.PasswordTextBox)
                               End Sub).Answer("OK")
             user.On(Of Login)(Sub(f)
                                   f.PasswordTextBox.Text = "1234"
@@ -75,6 +76,11 @@ Public Class DatabaseTests
     Public Sub An_order_gets_a_header_and_a_line_for_each_case_and_product_scan()
         Dim main As Main = StartMain()
         main.MenuOrders.Enabled = True
+        ' With no vendor list to show, the dialog can still be cancelled.
+        Using user As New Clerk
+            user.Answer("OK").On(Of OrderInfo)(Sub(f) f.Button2.PerformClick())
+            Offline(Sub() main.MenuOrders.PerformClick())
+        End Using
         Using user As New Clerk
             user.On(Of OrderInfo)(Sub(f)
                                       f.ComboBox1.SelectedIndex = 0
@@ -138,20 +144,64 @@ Public Class DatabaseTests
                                   End Sub)
             user.On(Of Orders)(Sub(f)
                                    f.Mode.PerformClick()
+                                   f.UPC.Text = "036000291452"
+                                   f.TextBox1.Text = "1"
+                                   Press(f.TextBox1, ChrW(13))
                                    f.UPC.Text = "012345678905"
                                    f.TextBox1.Text = "4"
                                    Press(f.TextBox1, ChrW(13))
                                    f.CloseC.PerformClick()
                                End Sub)
+            ' "y" is typed into the description; an item that can't be saved keeps the dialog open.
+            Dim typed As Boolean
+            user.On(Of GetUpcW)(Sub(f)
+                                    f.TextBox1.Focus()
+                                    Press(f.TextBox1, "y"c)
+                                    typed = f.TextBox1.Focused
+                                    f.TextBox1.Text = "olive oil"
+                                    f.TextBox2.Text = "6"
+                                    Offline(Sub() f.Button1.PerformClick())
+                                End Sub).Answer("OK")
             user.On(Of GetUpcW)(Sub(f)
                                     f.TextBox1.Text = "olive oil"
                                     f.TextBox2.Text = "6"
                                     f.Button1.PerformClick()
                                 End Sub)
             main.MenuOrders.PerformClick()
+            Assert.True(typed)
         End Using
         Assert.Equal("OLIVE OIL", Scalar("select Description from items where upc = @p0", "01234567890"))
         Assert.Equal(6, Scalar("select case_qty from items where upc = @p0", "01234567890"))
-        Assert.Equal(4, Scalar("select Qty_Ord from pOrderD where UPC = @p0 and VendorID = 'V02'", "01234567890"))
+        ' The line has no case quantity of its own, not that of the item looked up before.
+        Assert.Equal(New Object() {4, 0}, Row("select Qty_Ord, Case_qty from pOrderD where UPC = '01234567890' and VendorID = 'V02'"))
+    End Sub
+
+    <Fact>
+    Public Sub An_order_keeps_its_dates_and_costs_under_a_day_first_decimal_comma_culture()
+        Scalar("insert into VENDORS (Vendor_ID, Name) values ('V03', 'ZETA FOODS')")
+        Dim main As Main = StartMain()
+        main.MenuOrders.Enabled = True
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Using user As New Clerk
+                user.On(Of OrderInfo)(Sub(f)
+                                          f.ComboBox1.SelectedIndex = 2
+                                          f.Button1.PerformClick()
+                                      End Sub)
+                user.On(Of Orders)(Sub(f)
+                                       f.Mode.PerformClick()
+                                       f.UPC.Text = "070784000510"
+                                       f.TextBox1.Text = "2"
+                                       Press(f.TextBox1, ChrW(13))
+                                       f.CloseC.PerformClick()
+                                   End Sub)
+                main.MenuOrders.PerformClick()
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.Equal(Of Object)(Today, Scalar("select OrderDate from Porders where OrderID = @p0", CInt(Order_001)))
+        Assert.Equal(New Object() {Today, 0.4D, 0.8D}, Row("select OrderDate, UnitPrice, TotAmt from pOrderD where VendorID = 'V03'"))
     End Sub
 End Class

@@ -21,6 +21,8 @@ Public Class MaintenanceTests
 
     <Fact>
     Public Sub Lookup_by_UPC_and_by_vendor_number_fills_the_form()
+        ' An item with no price yet, filed under a department that is no longer listed.
+        Scalar("insert into items (UPC, DepID, Description) values ('08000000001', 99, 'LOOSE TEA')")
         Dim seen As New List(Of String)
         Using user As New Clerk
             user.On(Of Maintenance)(Sub(f)
@@ -29,35 +31,104 @@ Public Class MaintenanceTests
                                         seen.Add(f.TextBox1.Text & " " & f.DescripT.Text & " " & f.TextBox7.Text & " " & f.Button2.Text & " " & f.CheckBox2.Checked)
                                         Scan(f, ".7730")
                                         seen.Add(f.TextBox1.Text & " " & f.DescripT.Text & " " & f.Label38.Text)
+                                        Scan(f, "08000000001")
+                                        seen.Add(f.DescripT.Text & " " & f.ComboBox2.SelectedIndex & " " & f.Label51.Text & " " & f.TextBox30.Text)
                                         f.Close()
                                     End Sub)
             Open()
         End Using
-        Assert.Equal({"True GROCERY,HOUSEHOLD,UNKNOWN", "03600029145 CORN FLAKES CEREAL 4.99 GROCERY True", "04963406312 PAPER TOWELS 6 ROLL 2 @ 5.00"}, seen)
+        Assert.Equal({"True GROCERY,HOUSEHOLD,UNKNOWN", "03600029145 CORN FLAKES CEREAL 4.99 GROCERY True", "04963406312 PAPER TOWELS 6 ROLL 2 @ 5.00", "LOOSE TEA -1  0.00"}, seen)
+    End Sub
+
+    <Fact>
+    Public Sub Enter_moves_to_the_field_after_the_one_it_is_pressed_in()
+        Dim landed As New List(Of String)
+        Using user As New Clerk
+            user.On(Of Maintenance)(Sub(f)
+                                        Scan(f, "036000291452")
+                                        f.CheckBox1.Checked = True
+                                        Raise(f.ComboBox3, "KeyDown", New KeyEventArgs(Keys.Enter))
+                                        landed.Add(f.ActiveControl.Name)
+                                        Raise(f.ToolBar1, "ButtonClick", New ToolBarButtonClickEventArgs(f.Tool3))
+                                        Raise(f.TextBox22, "KeyDown", New KeyEventArgs(Keys.Enter))
+                                        landed.Add(f.ActiveControl.Name)
+                                        Raise(f.ToolBar1, "ButtonClick", New ToolBarButtonClickEventArgs(f.Tool4))
+                                        Press(f.TextBox25, ChrW(13))
+                                        landed.Add(f.ActiveControl.Name)
+                                        f.Close()
+                                    End Sub)
+            Open()
+        End Using
+        Assert.Equal({"CheckBox3", "TextBox24", "TextBox36"}, landed)
+    End Sub
+
+    <Fact>
+    Public Sub Costs_and_dates_entered_without_a_base_price_or_a_real_start_date_are_taken()
+        Dim shown As New List(Of String)
+        Using user As New Clerk
+            user.On(Of Maintenance)(Sub(f)
+                                        Scan(f, "049634063128")
+                                        ' No units for the price: the margin has no base.
+                                        f.TextBox2.Text = ""
+                                        f.TextBox27.Text = "24.00"
+                                        shown.Add(f.TextBox29.Text & " " & f.TextBox30.Text)
+                                        f.TextBox29.Text = "1.50"
+                                        shown.Add(f.TextBox30.Text)
+                                        f.TextBox2.Text = "2"
+                                        f.TextBox29.Text = "1.00"
+                                        shown.Add(f.TextBox30.Text)
+                                        ' Six digits that are no date, then an end date.
+                                        f.TextBox23.Text = "134526"
+                                        Raise(f.TextBox23, "Validating", New ComponentModel.CancelEventArgs)
+                                        f.TextBox20.Text = "12/31/2026"
+                                        Raise(f.TextBox20, "Validating", New ComponentModel.CancelEventArgs)
+                                        shown.Add(f.TextBox23.Text & " " & f.TextBox20.Text)
+                                        f.Close()
+                                    End Sub)
+            Open()
+        End Using
+        Assert.Equal({"4.00 0.00", "0.00", "60.00", "13/45/26 12/31/2026"}, shown)
     End Sub
 
     <Fact>
     Public Sub Save_writes_the_item_and_its_log()
+        Dim kept As String = Nothing
         Dim cleared As String = Nothing
         Using user As New Clerk
             user.On(Of Maintenance)(Sub(f)
                                         Scan(f, "070784000510")
                                         f.TextBox7.Text = "1.49"
+                                        ' 12 units, typed key by key; taxable with no level picked.
+                                        f.TextBox2.SelectAll()
+                                        For Each key As Char In "12"
+                                            f.TextBox2.SelectedText = key
+                                        Next
+                                        f.CheckBox1.Checked = True
+                                        f.ComboBox3.SelectedIndex = -1
+                                        ' A save that fails keeps the edits on screen.
+                                        Offline(Sub() f.Save.PerformClick())
+                                    End Sub).Answer("OK").Answer("OK")
+            user.On(Of Maintenance)(Sub(f)
+                                        kept = f.TextBox1.Text & " " & f.TextBox2.Text & " " & f.Save.Enabled
                                         f.Save.PerformClick()
                                         cleared = f.TextBox1.Text & f.DescripT.Text
                                         f.Close()
                                     End Sub)
             Open()
         End Using
+        Assert.Equal("07078400051 12 True", kept)
         Assert.Equal("", cleared)
-        Assert.Equal(1.49D, Scalar("select PRICE from items where upc = '07078400051'"))
+        Assert.Equal(New Object() {1.49D, 12, 0}, Row("select PRICE, NP_PRICE, TAX from items where upc = '07078400051'"))
         Assert.Equal(1, Scalar("select count(*) from DAILYLOG where upc = '07078400051' and FIELD = 'New Item' and USERINI = 'JD'"))
     End Sub
 
     <Fact>
     Public Sub An_unknown_UPC_is_added_as_a_new_item()
         TypeApp = 0
+        ' An item deleted before (status 3) can't be added again under its code.
+        Scalar("insert into items (UPC, Description, status) values ('04000000999', 'OLD SOAP', 3)")
         Using user As New Clerk
+            user.On(Of Maintenance)(Sub(f) Scan(f, "04000000999")).Answer("Yes").Answer("OK")
             user.On(Of Maintenance)(Sub(f) Scan(f, "040000001232")).Answer("Yes")
             user.On(Of Maintenance)(Sub(f)
                                         f.DescripT.Text = "hand soap"

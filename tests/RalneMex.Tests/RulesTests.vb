@@ -26,7 +26,7 @@ Public Class RulesTests
     <Theory>
     <InlineData("036000291452", "03600029145")>
     <InlineData("036000291453", "036000291453")>
-    <InlineData("123456", "00123400005")>
+    <InlineData("123456", "01234500006")>
     <InlineData("1234567890", "1234567890")>
     <InlineData("12A45", "12A45")>
     Public Sub UPCCK_drops_only_a_valid_check_digit(ByVal code As String, ByVal normal As String)
@@ -73,8 +73,11 @@ Public Class RulesTests
             Dim label As String = "none"
             Assert.Equal(3.2, m.UnitPriceC(3.2, 16, "OZ", label), 6)
             Assert.Equal("PER POUND", label)
-            Assert.Equal(10.0, m.UnitPriceC(10, 4, "LT", label), 6)
+            Assert.Equal(2.365, m.UnitPriceC(10, 4, "LT", label), 6)
             Assert.Equal("PER QUART", label)
+            Assert.Equal(1.0, m.UnitPriceC(4.4, 2, "KG", label), 6)
+            Assert.Equal(10.0, m.UnitPriceC(10, 453.6, "GR", label), 6)
+            Assert.Equal("PER POUND", label)
             label = "none"
             Assert.Equal(0.0, m.UnitPriceC(3.2, 16, "XX", label))
             Assert.Equal("none", label)

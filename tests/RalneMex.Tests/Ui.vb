@@ -26,6 +26,28 @@ Friend Module Ui
         GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {New KeyPressEventArgs(key)})
     End Sub
 
+    ''' <summary>Raises the control's event of that name, as the user's action there does.</summary>
+    Public Sub Raise(ByVal control As Object, ByVal name As String, ByVal e As EventArgs)
+        control.GetType().GetMethod("On" & name, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
+    End Sub
+
+    ''' <summary>KeyDown then KeyPress, as the Enter key raises them.</summary>
+    Public Sub Enter(ByVal control As Control)
+        Raise(control, "KeyDown", New KeyEventArgs(Keys.Enter))
+        Press(control, ChrW(13))
+    End Sub
+
+    ''' <summary>Runs the steps with the SQL Server out of reach, as when the network drops.</summary>
+    Public Sub Offline(ByVal steps As Action)
+        Dim online As String = ServerConnection
+        ServerConnection = "Data Source=127.0.0.1,1;Connect Timeout=2;Initial Catalog=OnPoint;User ID=opuser;Password=YOUR_PASSWORD;"
+        Try
+            steps()
+        Finally
+            ServerConnection = online
+        End Try
+    End Sub
+
     ''' <summary>The first row of a query's result.</summary>
     Public Function Row(ByVal sql As String) As Object()
         Using c As New SqlConnection(Server)
