@@ -20,7 +20,6 @@ Public Class DATAMAX
         Dim Line1 As String = ""
         Dim Line2 As String = ""
         Dim unitprice As String = ""
-        Dim asc As New System.Text.ASCIIEncoding
         Dim as1 As Integer
 
         Dim qty As Double

@@ -13,8 +13,6 @@ Partial Public Class Maintenance
         Dim e As Exception
         Dim scom() As String
 
-        Dim descrital As Double, uni_cost As Double, gp As Double, caseq As Double
-
         ' Codes of five characters or fewer are rejected silently, before any message or database
         ' work.
         If Len(Trim(TextBox1.Text)) <= 5 Then Return False
@@ -125,7 +123,7 @@ Partial Public Class Maintenance
             com.Parameters.AddWithValue("@shelfloc", TextBox12.Text)
             com.Parameters.AddWithValue("@stockloc", TextBox13.Text)
 
-30:         SqlCommand = SqlCommand & ",status=1 where upc = @upc"
+            SqlCommand = SqlCommand & ",status=1 where upc = @upc"
             com.Parameters.AddWithValue("@upc", TextBox1.Text)
 
             ' Every save also sets status=1 for this UPC.

@@ -29,7 +29,7 @@ Partial Public Class Maintenance
             Dim cmd As New SqlCommand("", cn)
             Try
                 cn.Open()
-121:            TextBox1.Text = Trim(TextBox1.Text)
+                TextBox1.Text = Trim(TextBox1.Text)
                 ' A leading "." means the rest of the entry, trimmed, is an exact vendor number.
                 If Microsoft.VisualBasic.Left(TextBox1.Text, 1) = "." Then
                     cmd.CommandText = "select * from items  where vend_num =@vend and status<>3"
@@ -74,7 +74,7 @@ Partial Public Class Maintenance
                     cmd.Parameters.AddWithValue("@upc", TextBox1.Text)
                     cmd.Parameters.AddWithValue("@vend", "%" & decode)
                 End If
-122:            newitem = False
+                newitem = False
                 Vend_id = ""
                 reader = cmd.ExecuteReader()
                 ' Read's result is not checked. When no row matches, IsDBNull below throws, and

@@ -27,7 +27,7 @@ Module Module1
     ''' Non-numeric input and other lengths come back unchanged.
     ''' </summary>
     Public Function UPCE2A(ByVal UPCE As String) As String
-        Dim AR(800), x, por, UPCA As String, Y As Integer
+        Dim AR(800), x, por, UPCA As String
 
         If IsNumeric(UPCE) = False Then
             Return UPCE

@@ -19,10 +19,8 @@ Public Class OCOM
         Dim i As Integer
 
         Dim txtPrint As String = ""
-        Dim txtWrite As String = ""
         Dim txt1 As String = ""
         Dim txt2 As String = ""
-        Dim Charset As New ASCIIEncoding
         Dim MKUP As Double
         Dim Price As Double
         Dim vname As String = ""
@@ -115,7 +113,7 @@ Public Class OCOM
     End Function
 
     Public Sub TCPIP()
-        Dim cBuf(4050), rBuf(4050) As Byte, Nt As Integer
+        Dim cBuf(4050), rBuf(4050) As Byte
         Dim Charset As New ASCIIEncoding
         Dim a2 As IPEndPoint
         Dim nbytes As Integer = 0

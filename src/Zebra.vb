@@ -7,7 +7,6 @@ Public Class Zebra
         Dim oa1 As String = ""
         Dim oa2 As String = ""
         Dim oa3 As String = ""
-        Dim y As ASCIIEncoding = New ASCIIEncoding()
         ' Retail price per item, the pack price over the count: 7.50 for 3 gives 2.50.
         Dim aus = Val(HWND.TextBox7.Text) / Val(HWND.TextBox2.Text)
 
