@@ -1,27 +1,11 @@
 Public Class Hash
-    Public Function EncrypPass(ByVal plainText As String) As String
+    Public Function ComputeHash(ByVal plainText As String) As String
 
         Dim bytes() As Byte = System.Text.Encoding.UTF8.GetBytes(plainText)
 
-        ' When set, 'src' holds an array of bytes to be hashed.
-        Dim src() As Byte = New Byte((bytes.Length) - 1) {}
-
-        'When set, 'hash holds the hash value returned from the 'hash tranformation.
-        Dim [hash]() As Byte
-
-        Dim x As Integer
-
-        For x = 0 To bytes.Length - 1
-            src(x) = bytes(x)
-        Next x
-
         Dim SHA As System.Security.Cryptography.HashAlgorithm = New System.Security.Cryptography.SHA1Managed()
 
-        [hash] = SHA.ComputeHash(src)
-
-        Dim hashValue As String = Convert.ToBase64String([hash])
-
-        Return hashValue
+        Return Convert.ToBase64String(SHA.ComputeHash(bytes))
 
     End Function
 
@@ -30,7 +14,7 @@ Public Class Hash
         If Len(Trim(hashValue)) = 0 Then Return False
 
         ' Hash the input plain text using the specified algoritm
-        Dim newHash As String = EncrypPass(plainText)
+        Dim newHash As String = ComputeHash(plainText)
 
         Return (hashValue = newHash)
 

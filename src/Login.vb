@@ -5,7 +5,7 @@ Public Class Login
 
     Public Sub Authentic()
 
-        Dim hshrx As New Hash
+        Dim hasher As New Hash
         Dim pin As Boolean
         If Len(UsernameTextBox.Text) = 0 Then
         Else
@@ -26,7 +26,7 @@ Public Class Login
                             reader = cmd.ExecuteReader
                             If reader.Read Then
 
-                                If hshrx.VerifyHash(PasswordTextBox.Text, Trim(reader.Item("system").ToString)) Then
+                                If hasher.VerifyHash(PasswordTextBox.Text, Trim(reader.Item("system").ToString)) Then
 
                                     reader.Close()
                                     cnx.Close()
@@ -77,7 +77,7 @@ Public Class Login
                                 Exit Sub
                             End If
 
-                            If hshrx.VerifyHash(PasswordTextBox.Text, Trim(reader.Item("AccessKey").ToString)) Then
+                            If hasher.VerifyHash(PasswordTextBox.Text, Trim(reader.Item("AccessKey").ToString)) Then
                                 SetParam()
 
                                 reader.Close()

@@ -45,11 +45,11 @@ Public Class RulesTests
     <Fact>
     Public Sub Hash_verifies_only_the_password_it_was_made_from()
         Dim h As New Hash
-        Dim stored As String = h.EncrypPass("secret")
+        Dim stored As String = h.ComputeHash("secret")
         Assert.Equal("5en6G6MezRroT3XKqkdPOmY/BfQ=", stored)
         Assert.True(h.VerifyHash("secret", stored))
         Assert.False(h.VerifyHash("Secret", stored))
-        Assert.False(h.VerifyHash("", h.EncrypPass("")))
+        Assert.False(h.VerifyHash("", h.ComputeHash("")))
     End Sub
 
     <Theory>
