@@ -1,8 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports InTheHand.Net
-Imports InTheHand.Net.Ports
-Imports InTheHand.Net.Sockets
 Imports System.ComponentModel
 Partial Public Class Maintenance
     Inherits System.Windows.Forms.Form

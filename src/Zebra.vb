@@ -1,5 +1,3 @@
-Imports System.Text
-
 Public Class Zebra
     Public HWND As Maintenance
     Public Sub Print()
