@@ -212,7 +212,7 @@ Public Class Main
         RemoveItems.ShowDialog()
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuOrders.Click
+    Private Sub MenuOrders_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuOrders.Click
         ' Vendor and invoice are cleared so the info dialog starts empty. Orders opens only when
         ' that dialog sets nresp.
         VendId_001 = ""

@@ -366,7 +366,7 @@ Partial Public Class Maintenance
 		Keycode(eventArgs.KeyCode, 26)
 	End Sub
 	
-	Private Sub ComboBox4_SelectedIndexChanged_1(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles ComboBox4.SelectedIndexChanged
+	Private Sub ComboBox4_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles ComboBox4.SelectedIndexChanged
 		Dim ex As Exception
 		If isload Then Exit Sub
 		If cbstr > -2 Then
@@ -433,12 +433,12 @@ Partial Public Class Maintenance
 	''' TextBox30 as the drop from TextBox7 / TextBox2 to that unit price. Example: 100 over 4 gives
 	''' 25.00; with 60 over 2 the base is 30, so (30 - 25) / 30 * 100 gives 16.67.
 	''' </summary>
-	Private Sub TextBox27_TextChanged_1(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles TextBox27.TextChanged
+	Private Sub TextBox27_TextChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles TextBox27.TextChanged
 		If isload Then Exit Sub
 		Dim _value As Double
 		' Raising isload before writing TextBox29 and TextBox30 makes their TextChanged handlers,
 		' and this one, return at once, so the values set here are not recomputed a second time.
-		' The same flag also silences TextBox28_TextChanged_1 and ComboBox4_SelectedIndexChanged_1
+		' The same flag also silences TextBox28_TextChanged and ComboBox4_SelectedIndexChanged
 		' until it is cleared below.
 		isload = True
 		' Val reads empty or non-numeric text as 0, so a blank TextBox27 also lands here: the
@@ -482,7 +482,7 @@ Partial Public Class Maintenance
 	''' Unlike the TextBox27 handler this one does not raise isload, so writing TextBox29 runs
 	''' TextBox29_TextChanged, which then recomputes TextBox30 from the new unit price.
 	''' </summary>
-	Private Sub TextBox28_TextChanged_1(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles TextBox28.TextChanged
+	Private Sub TextBox28_TextChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles TextBox28.TextChanged
 		If isload Then Exit Sub
 		' A zero count leaves TextBox29 as it is instead of dividing by zero.
 		If Val(TextBox28.Text) = 0 Then

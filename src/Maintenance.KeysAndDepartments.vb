@@ -410,14 +410,14 @@ Partial Public Class Maintenance
         End If
     End Function
 
-    Private Sub ComboBox3_GotFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox3.GotFocus
+    Private Sub ComboBox3_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox3.GotFocus
         cbstr = -2
     End Sub
-    Private Sub ComboBox3_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ComboBox3.KeyDown
+    Private Sub ComboBox3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ComboBox3.KeyDown
         If e.KeyCode = Keys.PageUp Then cbstr = ComboBox3.SelectedIndex
         Call Me.Keycode(e.KeyCode, Me.ComboBox3.TabIndex)
     End Sub
-    Private Sub ComboBox3_SelectedIndexChanged1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox3.SelectedIndexChanged
+    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox3.SelectedIndexChanged
         If cbstr > -2 Then ComboBox3.SelectedIndex = cbstr
     End Sub
     Private Sub Spooler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spooler.Click

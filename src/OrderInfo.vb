@@ -104,7 +104,7 @@ Public Class OrderInfo
         End Using
     End Sub
 
-    Private Sub RecInfoV_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub OrderInfo_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' The caller sets ini to True so the vendor list loads on the first activation only.
         ' The first vendor is selected when there is one.
         If ini Then

@@ -8,7 +8,7 @@ Public Class Orders
     Dim Unit_Cost As Single = 0.0
     Dim CASEQTY As Integer = 0
 
-    Private Sub Receiving_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub Orders_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         UPC.Focus()
     End Sub
 
@@ -461,7 +461,7 @@ Public Class Orders
         End If
     End Sub
 
-    Private Sub Receiving_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Orders_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         fecha = GetDate()
         ' Clearing Label2 makes the first scan always take the lookup path.
         Label2.Text = ""
