@@ -14,7 +14,7 @@ Public Class GetUpcW
 
 
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             TextBox2.Focus()
         End If
     End Sub
@@ -36,7 +36,7 @@ Public Class GetUpcW
     End Sub
     Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2.KeyPress
 
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             Button1.Focus()
         End If
     End Sub
@@ -129,7 +129,7 @@ Public Class GetUpcW
     End Sub
 
     Private Sub UPC_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles UPC.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             If FORMFROM = 1 Then
                 UPC.Text = Orders.UPCCK(UPC.Text)
             Else

@@ -112,7 +112,7 @@ Public Class Login
     End Sub
 
     Private Sub PasswordTextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PasswordTextBox.KeyDown
-        If e.KeyCode = 121 Then
+        If e.KeyCode = Keys.F10 Then
             If Len(UsernameTextBox.Text) = 0 Then
                 UsernameTextBox.Focus()
 
@@ -150,7 +150,7 @@ Public Class Login
     End Sub
 
     Private Sub PasswordTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PasswordTextBox.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             If Len(UsernameTextBox.Text) = 0 Then
                 UsernameTextBox.Focus()
 
@@ -160,7 +160,7 @@ Public Class Login
     End Sub
 
     Private Sub UsernameTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles UsernameTextBox.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             If Len(UsernameTextBox.Text) = 0 Then
                 UsernameTextBox.Focus()
 

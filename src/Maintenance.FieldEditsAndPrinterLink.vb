@@ -12,10 +12,9 @@ Partial Public Class Maintenance
     Dim oldvalue As String
 
     Private Sub TextBox30_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox30.KeyPress
-        ' Enter (13) moves on to the next field.
+        ' Enter moves on to the next field.
         If Asc(e.KeyChar) = Keys.Return Then
-            ' The KeyPress path passes 13, so KeyCode handles it the same as Enter.
-            KeyCode(13, TextBox30.TabIndex)
+            Keycode(Keys.Return, TextBox30.TabIndex)
         End If
     End Sub
     Private Sub TextBox30_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox30.TextChanged
@@ -52,24 +51,24 @@ Partial Public Class Maintenance
     Private Sub TextBox34_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox34.KeyDown
         ' KeyDown passes the raw key code along with this field's tab position, and KeyCode
         ' decides where focus goes next.
-        KeyCode(e.keycode, TextBox34.TabIndex)
+        Keycode(e.KeyCode, TextBox34.TabIndex)
     End Sub
     Private Sub TextBox35_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox35.GotFocus
         TextBox35.Select(0, Len(TextBox35.Text))
     End Sub
     Private Sub TextBox35_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox35.KeyDown
-        KeyCode(e.keycode, TextBox35.TabIndex)
+        Keycode(e.KeyCode, TextBox35.TabIndex)
     End Sub
     Private Sub TextBox25_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox25.GotFocus
         TextBox25.Select(0, Len(TextBox25.Text))
     End Sub
     Private Sub TextBox25_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox25.KeyDown
-        keycode(e.keycode, TextBox25.TabIndex)
+        Keycode(e.KeyCode, TextBox25.TabIndex)
     End Sub
 
     Private Sub TextBox25_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox25.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            Keycode(13, TextBox25.TabIndex)
+            Keycode(Keys.Return, TextBox25.TabIndex)
         End If
     End Sub
 
@@ -83,7 +82,7 @@ Partial Public Class Maintenance
         TextBox36.Select(0, Len(TextBox36.Text))
     End Sub
     Private Sub TextBox36_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox36.KeyDown
-        keycode(e.keycode, TextBox36.TabIndex)
+        Keycode(e.KeyCode, TextBox36.TabIndex)
     End Sub
     Private Sub CheckBox4_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox4.GotFocus
         ' The check box is drawn darker while focused, since it has no text caret to show focus.
@@ -91,12 +90,12 @@ Partial Public Class Maintenance
         CheckBox4.BackColor = SystemColors.ControlDark
     End Sub
     Private Sub CheckBox4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CheckBox4.KeyDown
-        keycode(e.keycode, CheckBox4.TabIndex)
+        Keycode(e.KeyCode, CheckBox4.TabIndex)
     End Sub
 
     Private Sub CheckBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox4.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            Keycode(13, CheckBox4.TabIndex)
+            Keycode(Keys.Return, CheckBox4.TabIndex)
         End If
     End Sub
     Private Sub CheckBox4_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox4.LostFocus
@@ -106,12 +105,12 @@ Partial Public Class Maintenance
         CheckBox8.BackColor = SystemColors.ControlDark
     End Sub
     Private Sub CheckBox8_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CheckBox8.KeyDown
-        keycode(e.keycode, CheckBox8.TabIndex)
+        Keycode(e.KeyCode, CheckBox8.TabIndex)
     End Sub
 
     Private Sub CheckBox8_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox8.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            Keycode(13, CheckBox8.TabIndex)
+            Keycode(Keys.Return, CheckBox8.TabIndex)
         End If
     End Sub
     Private Sub CheckBox8_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox8.LostFocus
@@ -125,12 +124,12 @@ Partial Public Class Maintenance
         CheckBox5.BackColor = SystemColors.ControlDark
     End Sub
     Private Sub CheckBox5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CheckBox5.KeyDown
-        keycode(e.keycode, CheckBox5.TabIndex)
+        Keycode(e.KeyCode, CheckBox5.TabIndex)
     End Sub
 
     Private Sub CheckBox5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox5.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            Keycode(13, CheckBox5.TabIndex)
+            Keycode(Keys.Return, CheckBox5.TabIndex)
         End If
     End Sub
     Private Sub CheckBox5_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox5.LostFocus
@@ -145,12 +144,12 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub CheckBox9_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CheckBox9.KeyDown
-        keycode(e.keycode, CheckBox9.TabIndex)
+        Keycode(e.KeyCode, CheckBox9.TabIndex)
     End Sub
 
     Private Sub CheckBox9_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox9.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            Keycode(13, CheckBox9.TabIndex)
+            Keycode(Keys.Return, CheckBox9.TabIndex)
         End If
     End Sub
     Private Sub CheckBox9_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox9.LostFocus
@@ -164,12 +163,12 @@ Partial Public Class Maintenance
         CheckBox7.BackColor = SystemColors.ControlDark
     End Sub
     Private Sub CheckBox7_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CheckBox7.KeyDown
-        keycode(e.keycode, CheckBox7.TabIndex)
+        Keycode(e.KeyCode, CheckBox7.TabIndex)
     End Sub
 
     Private Sub CheckBox7_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox7.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            Keycode(13, CheckBox7.TabIndex)
+            Keycode(Keys.Return, CheckBox7.TabIndex)
         End If
     End Sub
     Private Sub CheckBox7_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox7.LostFocus
@@ -185,12 +184,12 @@ Partial Public Class Maintenance
         TextBox22.Select(0, Len(TextBox22.Text))
     End Sub
     Private Sub TextBox22_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox22.KeyDown
-        keycode(e.keycode, TextBox22.TabIndex)
+        Keycode(e.KeyCode, TextBox22.TabIndex)
     End Sub
 
     Private Sub TextBox22_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox22.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            Keycode(13, TextBox22.TabIndex)
+            Keycode(Keys.Return, TextBox22.TabIndex)
         End If
     End Sub
 
@@ -201,7 +200,7 @@ Partial Public Class Maintenance
     End Sub
     Private Sub TextBox3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox3.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            Keycode(13, TextBox3.TabIndex)
+            Keycode(Keys.Return, TextBox3.TabIndex)
         End If
     End Sub
     Private Sub TextBox3_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox3.LostFocus
@@ -219,12 +218,12 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub TextBox4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox4.KeyDown
-        KeyCode(e.keycode, TextBox4.TabIndex)
+        Keycode(e.KeyCode, TextBox4.TabIndex)
     End Sub
 
     Private Sub TextBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            Keycode(13, TextBox4.TabIndex)
+            Keycode(Keys.Return, TextBox4.TabIndex)
         End If
     End Sub
 
@@ -241,7 +240,7 @@ Partial Public Class Maintenance
 
     Private Sub TextBox5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            Keycode(13, TextBox5.TabIndex)
+            Keycode(Keys.Return, TextBox5.TabIndex)
         End If
     End Sub
     Private Sub TextBox5_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox5.LostFocus
@@ -252,7 +251,7 @@ Partial Public Class Maintenance
     End Sub
     Private Sub TextBox6_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox6.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            Keycode(13, TextBox6.TabIndex)
+            Keycode(Keys.Return, TextBox6.TabIndex)
         End If
     End Sub
     Private Sub TextBox6_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox6.LostFocus
@@ -263,7 +262,7 @@ Partial Public Class Maintenance
     End Sub
     Private Sub TextBox7_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox7.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            Keycode(13, TextBox7.TabIndex)
+            Keycode(Keys.Return, TextBox7.TabIndex)
         End If
     End Sub
     Private Sub TextBox7_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox7.LostFocus
@@ -276,36 +275,36 @@ Partial Public Class Maintenance
 
     Private Sub TextBox10_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox10.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            keycode(13, TextBox10.TabIndex)
+            Keycode(Keys.Return, TextBox10.TabIndex)
         End If
     End Sub
 
     Private Sub TextBox13_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox13.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            keycode(13, TextBox13.TabIndex)
+            Keycode(Keys.Return, TextBox13.TabIndex)
         End If
     End Sub
 
     Private Sub TextBox24_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox24.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            keycode(13, TextBox24.TabIndex)
+            Keycode(Keys.Return, TextBox24.TabIndex)
         End If
     End Sub
 
 
     Private Sub TextBox34_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox34.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            keycode(13, TextBox34.TabIndex)
+            Keycode(Keys.Return, TextBox34.TabIndex)
         End If
     End Sub
     Private Sub TextBox35_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox35.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            keycode(13, TextBox35.TabIndex)
+            Keycode(Keys.Return, TextBox35.TabIndex)
         End If
     End Sub
     Private Sub TextBox36_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox36.KeyPress
         If Asc(e.KeyChar) = Keys.Return Then
-            keycode(13, TextBox36.TabIndex)
+            Keycode(Keys.Return, TextBox36.TabIndex)
         End If
     End Sub
     Private Sub TextBox7_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox7.TextChanged

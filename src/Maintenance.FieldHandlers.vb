@@ -20,9 +20,9 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub CheckBox2_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox2.KeyPress
-		' Enter also raises KeyDown with Keys.Enter, which is 13, so Keycode receives 13 from both
-		' handlers.
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, CheckBox2.TabIndex)
+		' Enter also raises KeyDown with Keys.Enter, the same value as Keys.Return, so Keycode
+		' receives it from both handlers.
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, CheckBox2.TabIndex)
 	End Sub
     Private Sub CheckBox2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.LostFocus
         CheckBox2.BackColor = System.Drawing.SystemColors.Control
@@ -40,7 +40,7 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2.KeyPress
-        If Asc(e.KeyChar) = 13 Then Keycode(13, TextBox2.TabIndex)
+        If Asc(e.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox2.TabIndex)
     End Sub
 
     Private Sub TextBox2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox2.LostFocus
@@ -109,7 +109,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox23_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox23.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox23.TabIndex)
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox23.TabIndex)
 	End Sub
 	
     Private Sub TextBox23_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox23.TextChanged
@@ -161,7 +161,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox20_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox20.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox20.TabIndex)
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox20.TabIndex)
 	End Sub
 	
     Private Sub TextBox20_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles TextBox20.Validating
@@ -201,7 +201,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox26_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox26.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox26.TabIndex)
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox26.TabIndex)
 	End Sub
 	
     Private Sub TextBox26_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles TextBox26.Validating
@@ -228,7 +228,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox9_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox9.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox9.TabIndex)
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox9.TabIndex)
 	End Sub
 	
     ''' <summary>
@@ -247,7 +247,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox8_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox8.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox8.TabIndex)
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox8.TabIndex)
 	End Sub
 	
     Private Sub TextBox8_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles TextBox8.Validating
@@ -263,7 +263,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox11_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox11.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox11.TabIndex)
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox11.TabIndex)
 	End Sub
 	
     Private Sub TextBox11_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles TextBox11.Validating
@@ -282,7 +282,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox18_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox18.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox18.TabIndex)
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox18.TabIndex)
 	End Sub
 	
     Private Sub TextBox18_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox18.LostFocus
@@ -307,7 +307,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox21_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox21.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox21.TabIndex)
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox21.TabIndex)
 	End Sub
 	
     Private Sub TextBox21_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles TextBox21.Validating
@@ -323,7 +323,7 @@ Partial Public Class Maintenance
 	End Sub
 
     Private Sub TextBox19_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox19.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox19.TabIndex)
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox19.TabIndex)
 	End Sub
 	
     Private Sub TextBox19_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox19.LostFocus
@@ -400,7 +400,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox12_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox12.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox12.TabIndex)
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox12.TabIndex)
 	End Sub
 	
     Private Sub TextBox12_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox12.TextChanged
@@ -425,7 +425,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox27_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox27.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox27.TabIndex)
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox27.TabIndex)
 	End Sub
 	
 	''' <summary>
@@ -475,7 +475,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox28_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox28.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox28.TabIndex)
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox28.TabIndex)
 	End Sub
 	
 	''' <summary>
@@ -507,7 +507,7 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub TextBox29_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TextBox29.KeyPress
-		If Asc(eventArgs.KeyChar) = 13 Then Keycode(13, TextBox29.TabIndex)
+		If Asc(eventArgs.KeyChar) = Keys.Return Then Keycode(Keys.Return, TextBox29.TabIndex)
 	End Sub
 	
 	''' <summary>

@@ -22,7 +22,7 @@ Partial Public Class Maintenance
 
         ' Escape or F9. A new item is saved without asking. The form is cleared only if that save
         ' succeeds; a failed save keeps everything on screen.
-        If key = 27 Or key = 120 Then
+        If key = Keys.Escape Or key = Keys.F9 Then
             If Save.Enabled = True Then
                 If newitem = True Then
                     If SaveOpt() = False Then Exit Sub
@@ -46,8 +46,8 @@ Partial Public Class Maintenance
             End If
         End If
 
-        ' Enter or F10 moves forward; PageUp (33) moves back.
-        If key = 13 Or key = 121 Then
+        ' Enter or F10 moves forward; PageUp moves back.
+        If key = Keys.Return Or key = Keys.F10 Then
             ' The index argument is the caller's TabIndex, so the positions in the Select Case
             ' below must match the controls' TabIndex values.
             index += 1
@@ -67,7 +67,7 @@ Partial Public Class Maintenance
             End If
             nexttab = True
         End If
-        If key = 33 Then
+        If key = Keys.PageUp Then
             ' PageUp stops at the visible panel's lower bound instead of wrapping.
             index -= 1
             If Panel1.Visible = True Then
@@ -328,7 +328,7 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Return Then
 
             ' Pressing Enter again on an unchanged code does not reload the item.
             If oldupc = TextBox1.Text Then Exit Sub
@@ -352,11 +352,11 @@ Partial Public Class Maintenance
         Call Me.Keycode(e.KeyCode, Me.DescripT.TabIndex)
     End Sub
     Private Sub TextBox14_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox14.KeyPress
-        If Asc(e.KeyChar) = 13 Then Call Me.Keycode(13, Me.TextBox14.TabIndex)
+        If Asc(e.KeyChar) = Keys.Return Then Call Me.Keycode(Keys.Return, Me.TextBox14.TabIndex)
     End Sub
 
     Private Sub DescripT_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles DescripT.KeyPress
-        If Asc(e.KeyChar) = 13 Then Call Me.Keycode(13, Me.DescripT.TabIndex)
+        If Asc(e.KeyChar) = Keys.Return Then Call Me.Keycode(Keys.Return, Me.DescripT.TabIndex)
     End Sub
 
     Private Sub TextBox14_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DescripT.TextChanged, TextBox14.TextChanged
@@ -388,7 +388,7 @@ Partial Public Class Maintenance
 
     End Sub
     Private Sub CheckBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox1.KeyPress
-        If Asc(e.KeyChar) = 13 Then Call Me.Keycode(13, Me.CheckBox1.TabIndex)
+        If Asc(e.KeyChar) = Keys.Return Then Call Me.Keycode(Keys.Return, Me.CheckBox1.TabIndex)
     End Sub
     Private Sub CheckBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox1.LostFocus
         CheckBox1.BackColor = System.Drawing.SystemColors.Control

@@ -478,8 +478,7 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub CheckBox3_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox3.KeyPress
-        ' Asc 13 (Enter) is passed on as Enter.
-        If Asc(e.KeyChar) = 13 Then Keycode(13, CheckBox3.TabIndex)
+        If Asc(e.KeyChar) = Keys.Return Then Keycode(Keys.Return, CheckBox3.TabIndex)
     End Sub
 
     Private Sub CheckBox3_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox3.LostFocus
@@ -495,7 +494,7 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub CheckBox6_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CheckBox6.KeyPress
-        If Asc(e.KeyChar) = 13 Then Keycode(13, CheckBox6.TabIndex)
+        If Asc(e.KeyChar) = Keys.Return Then Keycode(Keys.Return, CheckBox6.TabIndex)
     End Sub
 
     Private Sub CheckBox6_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox6.LostFocus

@@ -239,7 +239,7 @@ Public Class Orders
 
         Dim Change As Boolean = False
 
-        If key = Keys.Enter Or key = 121 Then
+        If key = Keys.Enter Or key = Keys.F10 Then
             index += 1
             If index > 6 Then
                 index = 0
@@ -437,26 +437,26 @@ Public Class Orders
     End Sub
 
     Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyDown
-        ' Key code 121 is F10, which adds the line like Enter does.
-        If e.KeyCode = 121 Then
+        ' F10 adds the line like Enter does.
+        If e.KeyCode = Keys.F10 Then
             AddBox()
         End If
     End Sub
 
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             AddBox()
         End If
     End Sub
 
     Private Sub UPC_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles UPC.KeyDown
-        If e.KeyCode = 121 Then TextBox1.Focus()
+        If e.KeyCode = Keys.F10 Then TextBox1.Focus()
     End Sub
 
     Private Sub UPC_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles UPC.KeyPress
         ' Enter in the code box only moves focus to the quantity box. The add itself starts from
         ' there.
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Return Then
             TextBox1.Focus()
         End If
     End Sub

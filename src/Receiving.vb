@@ -237,23 +237,23 @@ Public Class Receiving
     End Sub
 
     Private Sub UPC_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles UPC.KeyPress
-        If Asc(e.KeyChar) = 13 Then TextBox1.Focus()
+        If Asc(e.KeyChar) = Keys.Return Then TextBox1.Focus()
     End Sub
 
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        If Asc(e.KeyChar) = 13 Then AddBox()
+        If Asc(e.KeyChar) = Keys.Return Then AddBox()
     End Sub
 
     Private Sub UPC2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles UPC2.KeyPress
-        If Asc(e.KeyChar) = 13 Then ShowItem(UPC2, LblDescription2, LblPrice2)
+        If Asc(e.KeyChar) = Keys.Return Then ShowItem(UPC2, LblDescription2, LblPrice2)
     End Sub
 
     Private Sub UPC3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles UPC3.KeyPress
-        If Asc(e.KeyChar) = 13 Then ShowItem(UPC3, LblDescription3, LblPrice3)
+        If Asc(e.KeyChar) = Keys.Return Then ShowItem(UPC3, LblDescription3, LblPrice3)
     End Sub
 
     Private Sub Promotion_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2.KeyPress, TextBox3.KeyPress, TextBox4.KeyPress, TextBox5.KeyPress
-        If Asc(e.KeyChar) = 13 Then SelectNextControl(sender, True, True, True, True)
+        If Asc(e.KeyChar) = Keys.Return Then SelectNextControl(sender, True, True, True, True)
     End Sub
 
     Private Sub Close_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseC.Click

@@ -86,8 +86,8 @@ Public Class RemoveItems
     End Sub
 
     Private Sub UPC_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles UPC.KeyPress
-        ' Enter (13) runs the same lookup as F10 in UPC_KeyDown.
-        If Asc(e.KeyChar) = 13 Then
+        ' Enter runs the same lookup as F10 in UPC_KeyDown.
+        If Asc(e.KeyChar) = Keys.Return Then
             UPC.Text = UPCCK(UPC.Text)
             Using sqlConnection1 As New SqlClient.SqlConnection(ServerConnection)
                 Dim cmd As New SqlClient.SqlCommand("", sqlConnection1)
