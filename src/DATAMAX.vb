@@ -50,44 +50,44 @@ Public Class DATAMAX
         End If
 
         ' Each command is framed by a Chr(2) prefix and a CR terminator.
-        Descrip = Chr(2) + "e" + Chr(13) + Chr(2) + "L" + Chr(13) + "D11" + Chr(13)
+        Descrip = Chr(2) + "e" + vbCr + Chr(2) + "L" + vbCr + "D11" + vbCr
 
 
         Dim TL As Double = Val(TypeLabel)
         ' Any value other than 1, 3 or 4 adds no label body, so only the trailer lines are sent.
         Select Case TL
             Case 1
-                Descrip = Descrip + "321100000140290UNIT PRICE" + Chr(13)
-                Descrip = Descrip + "321100000140165YOU PAY" + Chr(13)
+                Descrip = Descrip + "321100000140290UNIT PRICE" + vbCr
+                Descrip = Descrip + "321100000140165YOU PAY" + vbCr
                 Descrip = Descrip + "332103000300300" + Format(up, "$#####0.00") + vbCr
                 ' Centres within 20 characters, so a 12-character unit price gets 4 leading
                 ' spaces.
-                Descrip = Descrip + "321100000450325" + Space(CInt((20 - Microsoft.VisualBasic.Len(unitprice)) / 2)) + unitprice + Chr(13)
+                Descrip = Descrip + "321100000450325" + Space(CInt((20 - Microsoft.VisualBasic.Len(unitprice)) / 2)) + unitprice + vbCr
                 ' Math.Max stops the pad count going negative for long values.
-                Descrip = Descrip + "361103000500305" + Space(Math.Max(0, 10 - Len((qty).ToString))) + Format(qty, "$#####0.00") + Chr(13)
+                Descrip = Descrip + "361103000500305" + Space(Math.Max(0, 10 - Len((qty).ToString))) + Format(qty, "$#####0.00") + vbCr
 
-                Descrip = Descrip + "331100000650310" + Mid(HWND.DescripT.Text, 1, 30) + Chr(13)
+                Descrip = Descrip + "331100000650310" + Mid(HWND.DescripT.Text, 1, 30) + vbCr
                 Descrip = Descrip + "321100000750310" + HWND.Vend_id + vbCr
-                Descrip = Descrip + "321100000750140" + HWND.TextBox24.Text & " " + Trim(HWND.ComboBox4.Text & "") + Chr(13)
+                Descrip = Descrip + "321100000750140" + HWND.TextBox24.Text & " " + Trim(HWND.ComboBox4.Text & "") + vbCr
 
-                Descrip = Descrip + "3b0002001000270" + Trim(HWND.TextBox1.Text) + Chr(13)
-                Descrip = Descrip + "E" & Chr(13)
+                Descrip = Descrip + "3b0002001000270" + Trim(HWND.TextBox1.Text) + vbCr
+                Descrip = Descrip + "E" & vbCr
                 GoTo linout
             Case 2
             Case 3
                 'MLA
                 Descrip = Descrip + "T 5 0 90 5 UNIT PRICE" + vbCrLf
                 Descrip = Descrip + "T 5 0 340 5 YOU PAY" + vbCrLf
-                Descrip = Descrip + "T Impact14.cpf 0 110 25 " + Format(up, "$#####0.00") + vbCr + vbLf
+                Descrip = Descrip + "T Impact14.cpf 0 110 25 " + Format(up, "$#####0.00") + vbCrLf
                 Descrip = Descrip + "T 5 0 50 75 " + Space(CInt((20 - Microsoft.VisualBasic.Len(unitprice)) / 2)) + unitprice + vbCrLf
 
-                Descrip = Descrip + "T Impact24.cpf 0 230 25 " + Space(Math.Max(0, 10 - Len((qty).ToString))) + Format(qty, "$#####0.00") + Chr(13) + Chr(10)
+                Descrip = Descrip + "T Impact24.cpf 0 230 25 " + Space(Math.Max(0, 10 - Len((qty).ToString))) + Format(qty, "$#####0.00") + vbCrLf
 
-                Descrip = Descrip + "T 7 2 50 100 " + Mid(HWND.DescripT.Text, 1, 30) + Chr(13) + Chr(10)
+                Descrip = Descrip + "T 7 2 50 100 " + Mid(HWND.DescripT.Text, 1, 30) + vbCrLf
                 Descrip = Descrip + "T 5 0 50 150 " + HWND.Vend_id + vbCrLf
                 Descrip = Descrip + "BT 0 1 0" + vbCrLf
                 Descrip = Descrip + "B UPCA 2 1 40 135 150 " + Trim(HWND.TextBox1.Text) + vbCrLf
-                Descrip = Descrip + "T 5 0 420 135 " + HWND.TextBox24.Text & " " + Trim(HWND.ComboBox4.Text & "") + Chr(13) + Chr(10)
+                Descrip = Descrip + "T 5 0 420 135 " + HWND.TextBox24.Text & " " + Trim(HWND.ComboBox4.Text & "") + vbCrLf
                 GoTo linout
             Case 4
                 Descrip = Descrip + "321100000140240UNIT PRICE" + vbCr
@@ -95,16 +95,16 @@ Public Class DATAMAX
                 Descrip = Descrip + "321100000500230" + HWND.Label50.Text + vbCr
                 Descrip = Descrip + "321100000550285" + Mid(HWND.DescripT.Text, 1, 30) + vbCr
                 Descrip = Descrip + "3B0002000900280" + Trim(HWND.TextBox1.Text) + vbCr
-                Descrip = Descrip + "E" & Chr(13)
+                Descrip = Descrip + "E" & vbCr
                 GoTo linout
         End Select
 
 ' These trailer lines are appended for every label type.
 linout:
-        Descrip = Descrip + "BT OFF" + Chr(13) + Chr(10)
-        Descrip = Descrip + "BT OFF" + Chr(13) + Chr(10)
-        Descrip = Descrip + "FORM" + Chr(13) + Chr(10)
-        Descrip = Descrip + "PRINT" + Chr(13) + Chr(10)
+        Descrip = Descrip + "BT OFF" + vbCrLf
+        Descrip = Descrip + "BT OFF" + vbCrLf
+        Descrip = Descrip + "FORM" + vbCrLf
+        Descrip = Descrip + "PRINT" + vbCrLf
 
 
         ' Connection 0 selects the network printer, and any other value selects Bluetooth.

@@ -156,7 +156,7 @@ Public Class GetUpcW
                         TextBox2.Focus()
                         newitem = False
                     Else
-                        If MsgBox("Item NOT EXIST, Do you want to ADD this ITEM?..", 4 + 256 + 16, "GarnoNia") = 6 Then
+                        If MsgBox("Item NOT EXIST, Do you want to ADD this ITEM?..", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, "GarnoNia") = MsgBoxResult.Yes Then
                             TextBox1.Enabled = True
                             TextBox2.Enabled = True
                             TextBox1.Focus()

@@ -26,7 +26,7 @@ Public Class IniIp
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim ptype As Integer = 1
         If Len(Trim(TextBox2.Text)) = 0 Then
-            MsgBox("INPUT THE SERVER NAME", 16, "ERROR")
+            MsgBox("INPUT THE SERVER NAME", MsgBoxStyle.Critical, "ERROR")
             TextBox2.Focus()
             Exit Sub
         End If

@@ -389,7 +389,7 @@ Partial Public Class Maintenance
                         ' Not found clears the UPC, but Save is still enabled so the item can be
                         ' entered by hand.
                         TextBox1.Text = ""
-                        MsgBox("This item is not found in the MASTER data" & Chr(13) & _
+                        MsgBox("This item is not found in the MASTER data" & vbCr & _
                                "Please Add this item MANUALLY")
                         Save.Enabled = True
                     End If

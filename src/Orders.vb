@@ -396,7 +396,7 @@ Public Class Orders
                         UPCCK = Strings.Left(str, 11)
                     End If
                 Else
-                    MsgBox("BAD UPC, PLEASE SCAN PRODUCT AGAIN..", 16, "SCANNING ERROR ")
+                    MsgBox("BAD UPC, PLEASE SCAN PRODUCT AGAIN..", MsgBoxStyle.Critical, "SCANNING ERROR ")
                     UPCCK = ""
                 End If
             End If
@@ -432,7 +432,7 @@ Public Class Orders
             Exit Sub
         End If
         Mode.Text = "BY CASES"
-        UPC.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        UPC.BackColor = Color.FromArgb(255, 255, 128)
         UPC.Focus()
     End Sub
 
@@ -469,7 +469,7 @@ Public Class Orders
         LblUPC.Text = ""
         LblDescription.Text = ""
         Mode.Text = "BY CASES"
-        UPC.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        UPC.BackColor = Color.FromArgb(255, 255, 128)
         UPC.Focus()
         UPC.Text = ""
     End Sub

@@ -12,7 +12,7 @@ Public Class RecInfoV
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         If ComboBox1.SelectedIndex < 0 Or Len(TextBox1.Text) = 0 Then
-            MsgBox("SELECT VENDOR ID AND INPUT INVOICE NUMBER", 16, "ERROR")
+            MsgBox("SELECT VENDOR ID AND INPUT INVOICE NUMBER", MsgBoxStyle.Critical, "ERROR")
             Exit Sub
         End If
         ' Verifexist returns True when the invoice must be refused, so False is the only path that
@@ -35,7 +35,7 @@ Public Class RecInfoV
             nresp = True
             Me.Close()
         Else
-            MsgBox("INVOICE ALREADY UPLOAD!", 16, "ERROR")
+            MsgBox("INVOICE ALREADY UPLOAD!", MsgBoxStyle.Critical, "ERROR")
         End If
     End Sub
 

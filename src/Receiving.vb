@@ -25,7 +25,7 @@ Public Class Receiving
         LblUPC.Text = ""
         LblDescription.Text = ""
         Mode.Text = "BY CASES"
-        UPC.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        UPC.BackColor = Color.FromArgb(255, 255, 128)
         UPC.Text = ""
         itemupc = ""
         For Each box As Control In New Control() {UPC2, UPC3, LblDescription2, LblDescription3, LblPrice2, LblPrice3, TextBox2, TextBox3, TextBox4, TextBox5}
@@ -146,7 +146,7 @@ Public Class Receiving
                     reader.Close()
                     desc.Text = ""
                     price.Text = ""
-                    MsgBox("Item not FOUND", 16, "ERROR")
+                    MsgBox("Item not FOUND", MsgBoxStyle.Critical, "ERROR")
                     code.Focus()
                 End If
             Catch ex As Exception
@@ -223,7 +223,7 @@ Public Class Receiving
             UPC.BackColor = Color.Cyan
         Else
             Mode.Text = "BY CASES"
-            UPC.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+            UPC.BackColor = Color.FromArgb(255, 255, 128)
         End If
         UPC.Focus()
     End Sub

@@ -10,7 +10,7 @@ Public Class RemoveItems
         ' Label1 is filled only by a successful lookup, so empty means no item is loaded.
         If Len(Label1.Text) = 0 Then Exit Sub
         If ComboBox1.SelectedIndex < 0 Then
-            MsgBox("Please select the reason for removing the item ", 16, "ERROR")
+            MsgBox("Please select the reason for removing the item ", MsgBoxStyle.Critical, "ERROR")
             Exit Sub
         End If
         Using sqlConnection1 As New SqlClient.SqlConnection(ServerConnection)
@@ -74,7 +74,7 @@ Public Class RemoveItems
                         TextBox1.Focus()
                         Button1.Enabled = True
                     Else
-                        MsgBox("Item not FOUND", 16, "ERROR")
+                        MsgBox("Item not FOUND", MsgBoxStyle.Critical, "ERROR")
                         Button1.Enabled = False
                     End If
                 Catch ex As Exception
@@ -102,7 +102,7 @@ Public Class RemoveItems
                         TextBox1.Focus()
                         Button1.Enabled = True
                     Else
-                        MsgBox("Item not FOUND", 16, "ERROR")
+                        MsgBox("Item not FOUND", MsgBoxStyle.Critical, "ERROR")
                         Button1.Enabled = False
                     End If
                 Catch ex As Exception
