@@ -1,5 +1,5 @@
 Public Class DATAMAX
-    Public HWND As Maintenance
+    Public ItemForm As Maintenance
     Private Header As HeadS 'Print Data
 
     Private Structure HeadS
@@ -26,11 +26,11 @@ Public Class DATAMAX
 
         ' Val returns 0 for empty or non-numeric text, so an empty or zero divisor gives a Double
         ' Infinity or NaN instead of an exception.
-        qty = Val(HWND.TextBox7.Text) / Val(HWND.TextBox2.Text)
-        Dim up As Double = HWND.UnitPriceC(qty, Val(HWND.TextBox24.Text), Trim(HWND.ComboBox4.Text & ""), unitprice)
+        qty = Val(ItemForm.TextBox7.Text) / Val(ItemForm.TextBox2.Text)
+        Dim up As Double = ItemForm.UnitPriceC(qty, Val(ItemForm.TextBox24.Text), Trim(ItemForm.ComboBox4.Text & ""), unitprice)
 
         ' The description is cut to 25 characters before it is split.
-        Descrip = (Microsoft.VisualBasic.Left(HWND.DescripT.Text, 25))
+        Descrip = (Microsoft.VisualBasic.Left(ItemForm.DescripT.Text, 25))
 
         ' Breaks at the last space or hyphen in positions 6 to 13, keeping the separator on Line1.
         ' "ORGANIC WHOLE MILK" gives "ORGANIC " and "WHOLE MILK". With no break character there,
@@ -66,11 +66,11 @@ Public Class DATAMAX
                 ' Math.Max stops the pad count going negative for long values.
                 Descrip = Descrip + "361103000500305" + Space(Math.Max(0, 10 - Len((qty).ToString))) + Format(qty, "$#####0.00") + vbCr
 
-                Descrip = Descrip + "331100000650310" + Mid(HWND.DescripT.Text, 1, 30) + vbCr
-                Descrip = Descrip + "321100000750310" + HWND.Vend_id + vbCr
-                Descrip = Descrip + "321100000750140" + HWND.TextBox24.Text & " " + Trim(HWND.ComboBox4.Text & "") + vbCr
+                Descrip = Descrip + "331100000650310" + Mid(ItemForm.DescripT.Text, 1, 30) + vbCr
+                Descrip = Descrip + "321100000750310" + ItemForm.Vend_id + vbCr
+                Descrip = Descrip + "321100000750140" + ItemForm.TextBox24.Text & " " + Trim(ItemForm.ComboBox4.Text & "") + vbCr
 
-                Descrip = Descrip + "3b0002001000270" + Trim(HWND.TextBox1.Text) + vbCr
+                Descrip = Descrip + "3b0002001000270" + Trim(ItemForm.TextBox1.Text) + vbCr
                 Descrip = Descrip + "E" & vbCr
                 GoTo linout
             Case 2
@@ -83,18 +83,18 @@ Public Class DATAMAX
 
                 Descrip = Descrip + "T Impact24.cpf 0 230 25 " + Space(Math.Max(0, 10 - Len((qty).ToString))) + Format(qty, "$#####0.00") + vbCrLf
 
-                Descrip = Descrip + "T 7 2 50 100 " + Mid(HWND.DescripT.Text, 1, 30) + vbCrLf
-                Descrip = Descrip + "T 5 0 50 150 " + HWND.Vend_id + vbCrLf
+                Descrip = Descrip + "T 7 2 50 100 " + Mid(ItemForm.DescripT.Text, 1, 30) + vbCrLf
+                Descrip = Descrip + "T 5 0 50 150 " + ItemForm.Vend_id + vbCrLf
                 Descrip = Descrip + "BT 0 1 0" + vbCrLf
-                Descrip = Descrip + "B UPCA 2 1 40 135 150 " + Trim(HWND.TextBox1.Text) + vbCrLf
-                Descrip = Descrip + "T 5 0 420 135 " + HWND.TextBox24.Text & " " + Trim(HWND.ComboBox4.Text & "") + vbCrLf
+                Descrip = Descrip + "B UPCA 2 1 40 135 150 " + Trim(ItemForm.TextBox1.Text) + vbCrLf
+                Descrip = Descrip + "T 5 0 420 135 " + ItemForm.TextBox24.Text & " " + Trim(ItemForm.ComboBox4.Text & "") + vbCrLf
                 GoTo linout
             Case 4
                 Descrip = Descrip + "321100000140240UNIT PRICE" + vbCr
                 Descrip = Descrip + "332103000350290" + Format(qty, "$#####0.00") + vbCr
-                Descrip = Descrip + "321100000500230" + HWND.Label50.Text + vbCr
-                Descrip = Descrip + "321100000550285" + Mid(HWND.DescripT.Text, 1, 30) + vbCr
-                Descrip = Descrip + "3B0002000900280" + Trim(HWND.TextBox1.Text) + vbCr
+                Descrip = Descrip + "321100000500230" + ItemForm.Label50.Text + vbCr
+                Descrip = Descrip + "321100000550285" + Mid(ItemForm.DescripT.Text, 1, 30) + vbCr
+                Descrip = Descrip + "3B0002000900280" + Trim(ItemForm.TextBox1.Text) + vbCr
                 Descrip = Descrip + "E" & vbCr
                 GoTo linout
         End Select
@@ -109,9 +109,9 @@ linout:
 
         ' Connection 0 selects the network printer, and any other value selects Bluetooth.
         If PrinterSel.Connection = 0 Then
-            HWND.TCPIP(Descrip)
+            ItemForm.TCPIP(Descrip)
         Else
-            HWND.BluetoothC(Descrip)
+            ItemForm.BluetoothC(Descrip)
         End If
     End Sub
 

@@ -161,22 +161,22 @@ Partial Public Class Maintenance
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
-        ' Each printer is handed this form through HWND before Print. An unmatched type
+        ' Each printer is handed this form through ItemForm before Print. An unmatched type
         ' prints nothing, and focus still returns to the UPC box.
         Select Case PrinterSel.type
             Case 1
                 Dim z As New Zebra
-                z.HWND = Me
+                z.ItemForm = Me
                 z.Print()
 
             Case 2
                 Dim d As New DATAMAX
-                d.HWND = Me
+                d.ItemForm = Me
                 d.Print()
 
             Case 3
                 Dim oPrinter As New OCOM
-                oPrinter.HWND = Me
+                oPrinter.ItemForm = Me
                 oPrinter.Print()
 
         End Select

@@ -7,7 +7,7 @@ Imports System.Net
 ''' printer.
 ''' </summary>
 Public Class OCOM
-    Public HWND As Maintenance
+    Public ItemForm As Maintenance
     Sub Print()
         If PrinterSel.Connection = 0 Then
             TCPIP()
@@ -26,10 +26,10 @@ Public Class OCOM
         Dim vname As String = ""
         ' Val gives 0 for empty text, so an empty or zero TextBox2 makes MKUP infinity or NaN
         ' through Double division instead of raising an error.
-        MKUP = Val(HWND.TextBox7.Text) / Val(HWND.TextBox2.Text)
-        Price = HWND.UnitPriceC(MKUP, Val(HWND.TextBox24.Text), Trim(HWND.ComboBox4.Text & ""), vname)
+        MKUP = Val(ItemForm.TextBox7.Text) / Val(ItemForm.TextBox2.Text)
+        Price = ItemForm.UnitPriceC(MKUP, Val(ItemForm.TextBox24.Text), Trim(ItemForm.ComboBox4.Text & ""), vname)
 
-        txtPrint = Left(HWND.DescripT.Text, 25)
+        txtPrint = Left(ItemForm.DescripT.Text, 25)
         If Len(txtPrint) > 13 Then
 
             For i = 13 To 6 Step -1
@@ -58,31 +58,31 @@ Public Class OCOM
         ' TypeLabel values other than 1 to 3 add no fields, so a blank label is printed.
         Select Case Val(TypeLabel)
             Case 1
-                txtPrint = txtPrint & "T 0 1 202 27 " & Trim(HWND.TextBox14.Text) & vbCrLf
+                txtPrint = txtPrint & "T 0 1 202 27 " & Trim(ItemForm.TextBox14.Text) & vbCrLf
                 txtPrint = txtPrint & "T 0 2 20 7 Unit Price" & vbCrLf
                 txtPrint = txtPrint & "T Ari20Bpt.cpf 0 3 34 " & Format(Price, "#####0.00") & vbCrLf
                 txtPrint = txtPrint & "T Ari08pt.cpf 0 1 95 " & vname & vbCrLf
-                txtPrint = txtPrint & "T 0 2 19 137 " & Trim(HWND.Label46.Text) & vbCrLf
+                txtPrint = txtPrint & "T 0 2 19 137 " & Trim(ItemForm.Label46.Text) & vbCrLf
                 txtPrint = txtPrint & "T 0 2 416 10 RETAIL PRICE" & vbCrLf
                 txtPrint = txtPrint & "T Ari24Bpt.cpf 0 370 42 " & Format(MKUP, "#####0.00") & vbCrLf
 
-                txtPrint = txtPrint & "T Ari08pt.cpf 0 439 116 " & Trim(HWND.TextBox24.Text) & " " & Trim(HWND.ComboBox4.Text) & vbCrLf
+                txtPrint = txtPrint & "T Ari08pt.cpf 0 439 116 " & Trim(ItemForm.TextBox24.Text) & " " & Trim(ItemForm.ComboBox4.Text) & vbCrLf
                 txtPrint = txtPrint & "T Ari09Bpt.cpf 0 144 56 " & txt1 & vbCrLf
                 txtPrint = txtPrint & "T Ari09Bpt.cpf 0 144 83  " & txt2 & vbCrLf
                 ' Turns on human-readable digits under the following barcode; BT OFF below turns
                 ' them off.
                 txtPrint = txtPrint & "BT 0 1 0" & vbCrLf
-                txtPrint = txtPrint & "B UPCA 2 1 40 128 121 " & Trim(HWND.TextBox1.Text) & vbCrLf
+                txtPrint = txtPrint & "B UPCA 2 1 40 128 121 " & Trim(ItemForm.TextBox1.Text) & vbCrLf
             Case 2
-                txtPrint = txtPrint & "T 0 1 202 27 " & Trim(HWND.TextBox14.Text) & vbCrLf
+                txtPrint = txtPrint & "T 0 1 202 27 " & Trim(ItemForm.TextBox14.Text) & vbCrLf
                 txtPrint = txtPrint & "T Ari09Bpt.cpf 0 3 34 " & txt1 & vbCrLf
                 txtPrint = txtPrint & "T Ari09Bpt.cpf 0 3 60  " & txt2 & vbCrLf
-                txtPrint = txtPrint & "T 0 2 19 137 " & Trim(HWND.Label46.Text) & vbCrLf
+                txtPrint = txtPrint & "T 0 2 19 137 " & Trim(ItemForm.Label46.Text) & vbCrLf
                 txtPrint = txtPrint & "T 0 2 416 10 RETAIL PRICE" & vbCrLf
                 txtPrint = txtPrint & "T Ari24Bpt.cpf 0 370 42 " & Format(MKUP, "#####0.00") & vbCrLf
-                txtPrint = txtPrint & "T Ari08pt.cpf 0 439 116 " & Trim(HWND.TextBox24.Text) & " " & Trim(HWND.ComboBox4.Text) & vbCrLf
+                txtPrint = txtPrint & "T Ari08pt.cpf 0 439 116 " & Trim(ItemForm.TextBox24.Text) & " " & Trim(ItemForm.ComboBox4.Text) & vbCrLf
                 txtPrint = txtPrint & "BT 0 1 0" & vbCrLf
-                txtPrint = txtPrint & "B UPCA 2 1 40 128 121 " & Trim(HWND.TextBox1.Text) & vbCrLf
+                txtPrint = txtPrint & "B UPCA 2 1 40 128 121 " & Trim(ItemForm.TextBox1.Text) & vbCrLf
 
             Case 3
                 txtPrint = txtPrint & "T 5 0 90 5 UNIT PRICE" & vbCrLf
@@ -94,13 +94,13 @@ Public Class OCOM
                 ' Padding counts MKUP.ToString, not the formatted text: 2.5 gives 7 spaces before
                 ' "$2.50".
                 txtPrint = txtPrint & "T Impact24.cpf 0 230 25 " & Microsoft.VisualBasic.Space(Math.Max(0, 10 - Len(MKUP.ToString))) & Format(MKUP, "$#####0.00") & vbCrLf
-                txtPrint = txtPrint & "T 7 2 50 100 " & Mid(HWND.DescripT.Text, 1, 30) & vbCrLf
+                txtPrint = txtPrint & "T 7 2 50 100 " & Mid(ItemForm.DescripT.Text, 1, 30) & vbCrLf
 
-                txtPrint = txtPrint & "T 5 0 50 150 " & HWND.Vend_id & vbCrLf
+                txtPrint = txtPrint & "T 5 0 50 150 " & ItemForm.Vend_id & vbCrLf
 
                 txtPrint = txtPrint & "BT 0 1 0" & vbCrLf
-                txtPrint = txtPrint & "B UPCA 2 1 40 135 150 " & Trim(HWND.TextBox1.Text) & vbCrLf
-                txtPrint = txtPrint & "T 5 0 420 135 " & HWND.TextBox24.Text & " " & Trim(HWND.ComboBox4.Text & "") & vbCrLf
+                txtPrint = txtPrint & "B UPCA 2 1 40 135 150 " & Trim(ItemForm.TextBox1.Text) & vbCrLf
+                txtPrint = txtPrint & "T 5 0 420 135 " & ItemForm.TextBox24.Text & " " & Trim(ItemForm.ComboBox4.Text & "") & vbCrLf
         End Select
         txtPrint = txtPrint & "BT OFF" & vbCrLf
         txtPrint = txtPrint & "BT OFF" & vbCrLf
@@ -118,7 +118,7 @@ Public Class OCOM
         Dim a2 As IPEndPoint
         Dim nbytes As Integer = 0
         ' With no barcode, nothing is sent and the printer is not contacted.
-        If Len(Trim(HWND.TextBox1.Text)) = 0 Then
+        If Len(Trim(ItemForm.TextBox1.Text)) = 0 Then
             Return
         End If
 
@@ -157,7 +157,7 @@ Public Class OCOM
 
     End Sub
     Public Sub BluetoothC()
-        HWND.BluetoothC(plabel())
+        ItemForm.BluetoothC(plabel())
     End Sub
 
 End Class

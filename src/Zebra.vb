@@ -1,16 +1,16 @@
 Public Class Zebra
-    Public HWND As Maintenance
+    Public ItemForm As Maintenance
     Public Sub Print()
         Dim outS As String = ""
         Dim oa1 As String = ""
         Dim oa2 As String = ""
         Dim oa3 As String = ""
         ' Retail price per item, the pack price over the count: 7.50 for 3 gives 2.50.
-        Dim aus = Val(HWND.TextBox7.Text) / Val(HWND.TextBox2.Text)
+        Dim aus = Val(ItemForm.TextBox7.Text) / Val(ItemForm.TextBox2.Text)
 
-        Dim pu As Double = HWND.UnitPriceC(aus, Val(HWND.TextBox24.Text), Trim((HWND.ComboBox4.Text) & ""), oa1)
+        Dim pu As Double = ItemForm.UnitPriceC(aus, Val(ItemForm.TextBox24.Text), Trim((ItemForm.ComboBox4.Text) & ""), oa1)
 
-        outS = Left(HWND.DescripT.Text, 25)
+        outS = Left(ItemForm.DescripT.Text, 25)
         If Len(outS) > 13 Then
             Dim i As Integer
             ' Breaks the description after the last space or hyphen in characters 6 to 13, so the
@@ -41,37 +41,37 @@ Public Class Zebra
         ' Any other TypeLabel sends only the header and footer, with no fields.
         Select Case Val(TypeLabel)
             Case 1
-                outS = outS & "T 0 1 202 27 " & Trim(HWND.TextBox14.Text) & vbCrLf
+                outS = outS & "T 0 1 202 27 " & Trim(ItemForm.TextBox14.Text) & vbCrLf
                 outS = outS & "T 0 2 20 7 Unit Price" & vbCrLf
                 outS = outS & "T Ari20Bpt.cpf 0 3 34 " & Format(pu, "#####0.00") & vbCrLf
                 outS = outS & "T Ari08pt.cpf 0 1 95 " & oa1 & vbCrLf
-                outS = outS & "T 0 2 19 137 " & Trim(HWND.Label46.Text) & vbCrLf
+                outS = outS & "T 0 2 19 137 " & Trim(ItemForm.Label46.Text) & vbCrLf
 
                 outS = outS & "T 0 2 416 10 RETAIL PRICE" & vbCrLf
 
                 outS = outS & "T Ari24Bpt.cpf 0 370 42 " & Format(aus, "#####0.00") & vbCrLf
 
-                outS = outS & "T Ari08pt.cpf 0 439 116 " & Trim(HWND.TextBox24.Text) & " " & Trim(HWND.ComboBox4.Text) & vbCrLf
+                outS = outS & "T Ari08pt.cpf 0 439 116 " & Trim(ItemForm.TextBox24.Text) & " " & Trim(ItemForm.ComboBox4.Text) & vbCrLf
                 outS = outS & "T Ari09Bpt.cpf 0 144 56 " & oa2 & vbCrLf
                 outS = outS & "T Ari09Bpt.cpf 0 144 83  " & oa3 & vbCrLf
                 ' Prints the barcode digits under the bars until BT OFF.
                 outS = outS & "BT 0 1 0" & vbCrLf
-                outS = outS & "B UPCA 2 1 40 128 121 " & Trim(HWND.TextBox1.Text) & vbCrLf
+                outS = outS & "B UPCA 2 1 40 128 121 " & Trim(ItemForm.TextBox1.Text) & vbCrLf
 
             Case 2
-                outS = outS & "T 0 1 202 27 " & Trim(HWND.TextBox14.Text) & vbCrLf
+                outS = outS & "T 0 1 202 27 " & Trim(ItemForm.TextBox14.Text) & vbCrLf
                 outS = outS & "T Ari09Bpt.cpf 0 3 34 " & oa2 & vbCrLf
                 outS = outS & "T Ari09Bpt.cpf 0 3 60  " & oa3 & vbCrLf
-                outS = outS & "T 0 2 19 137 " & Trim(HWND.Label46.Text) & vbCrLf
+                outS = outS & "T 0 2 19 137 " & Trim(ItemForm.Label46.Text) & vbCrLf
 
                 outS = outS & "T 0 2 416 10 RETAIL PRICE" & vbCrLf
 
                 outS = outS & "T Ari24Bpt.cpf 0 370 42 " & Format(aus, "#####0.00") & vbCrLf
 
-                outS = outS & "T Ari08pt.cpf 0 439 116 " & Trim(HWND.TextBox24.Text) & " " & Trim(HWND.ComboBox4.Text) & vbCrLf
+                outS = outS & "T Ari08pt.cpf 0 439 116 " & Trim(ItemForm.TextBox24.Text) & " " & Trim(ItemForm.ComboBox4.Text) & vbCrLf
 
                 outS = outS & "BT 0 1 0" & vbCrLf
-                outS = outS & "B UPCA 2 1 40 128 121 " & Trim(HWND.TextBox1.Text) & vbCrLf
+                outS = outS & "B UPCA 2 1 40 128 121 " & Trim(ItemForm.TextBox1.Text) & vbCrLf
             Case 3
                 outS = outS & "T 5 0 90 5 UNIT PRICE" & vbCrLf
                 outS = outS & "T 5 0 340 5 YOU PAY" & vbCrLf
@@ -82,13 +82,13 @@ Public Class Zebra
                 ' The padding counts the unformatted value: 2.5 is 3 characters, so 7 spaces.
                 outS = outS & "T Impact24.cpf 0 230 25 " & Space(Math.Max(0, 10 - Len(aus.ToString))) & Format(aus, "$#####0.00") & vbCrLf
 
-                outS = outS & "T 7 2 50 100 " & Mid(HWND.DescripT.Text, 1, 30) & vbCrLf
-                outS = outS & "T 5 0 50 150 " & HWND.Vend_id & vbCrLf
+                outS = outS & "T 7 2 50 100 " & Mid(ItemForm.DescripT.Text, 1, 30) & vbCrLf
+                outS = outS & "T 5 0 50 150 " & ItemForm.Vend_id & vbCrLf
 
                 outS = outS & "BT 0 1 0" & vbCrLf
-                outS = outS & "B UPCA 2 1 40 135 150 " & Trim(HWND.TextBox1.Text) & vbCrLf
+                outS = outS & "B UPCA 2 1 40 135 150 " & Trim(ItemForm.TextBox1.Text) & vbCrLf
 
-                outS = outS & "T 5 0 420 135 " & HWND.TextBox24.Text & " " & Trim((HWND.ComboBox4.Text) & "") & vbCrLf
+                outS = outS & "T 5 0 420 135 " & ItemForm.TextBox24.Text & " " & Trim((ItemForm.ComboBox4.Text) & "") & vbCrLf
         End Select
         outS = outS & "BT OFF" & vbCrLf
         outS = outS & "BT OFF" & vbCrLf
@@ -96,9 +96,9 @@ Public Class Zebra
         outS = outS & "PRINT" & vbCrLf
         ' Connection 0 sends over TCP/IP, any other value over Bluetooth.
         If PrinterSel.Connection = 0 Then
-            HWND.TCPIP(outS)
+            ItemForm.TCPIP(outS)
         Else
-            HWND.BluetoothC(outS)
+            ItemForm.BluetoothC(outS)
         End If
     End Sub
 End Class
