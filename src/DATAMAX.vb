@@ -19,15 +19,15 @@ Public Class DATAMAX
         Dim Descrip As String = ""
         Dim Line1 As String = ""
         Dim Line2 As String = ""
-        Dim unitprice As String = ""
+        Dim unitLabel As String = ""
         Dim as1 As Integer
 
-        Dim qty As Double
+        Dim itemPrice As Double
 
         ' Val returns 0 for empty or non-numeric text, so an empty or zero divisor gives a Double
         ' Infinity or NaN instead of an exception.
-        qty = Val(ItemForm.TextBox7.Text) / Val(ItemForm.TextBox2.Text)
-        Dim up As Double = ItemForm.UnitPriceC(qty, Val(ItemForm.TextBox24.Text), Trim(ItemForm.ComboBox4.Text & ""), unitprice)
+        itemPrice = Val(ItemForm.TextBox7.Text) / Val(ItemForm.TextBox2.Text)
+        Dim unitPrice As Double = ItemForm.UnitPriceC(itemPrice, Val(ItemForm.TextBox24.Text), Trim(ItemForm.ComboBox4.Text & ""), unitLabel)
 
         ' The description is cut to 25 characters before it is split.
         Descrip = (Microsoft.VisualBasic.Left(ItemForm.DescripT.Text, 25))
@@ -59,12 +59,12 @@ Public Class DATAMAX
             Case 1
                 Descrip = Descrip + "321100000140290UNIT PRICE" + vbCr
                 Descrip = Descrip + "321100000140165YOU PAY" + vbCr
-                Descrip = Descrip + "332103000300300" + Format(up, "$#####0.00") + vbCr
+                Descrip = Descrip + "332103000300300" + Format(unitPrice, "$#####0.00") + vbCr
                 ' Centres within 20 characters, so a 12-character unit price gets 4 leading
                 ' spaces.
-                Descrip = Descrip + "321100000450325" + Space(CInt((20 - Microsoft.VisualBasic.Len(unitprice)) / 2)) + unitprice + vbCr
+                Descrip = Descrip + "321100000450325" + Space(CInt((20 - Microsoft.VisualBasic.Len(unitLabel)) / 2)) + unitLabel + vbCr
                 ' Math.Max stops the pad count going negative for long values.
-                Descrip = Descrip + "361103000500305" + Space(Math.Max(0, 10 - Len((qty).ToString))) + Format(qty, "$#####0.00") + vbCr
+                Descrip = Descrip + "361103000500305" + Space(Math.Max(0, 10 - Len((itemPrice).ToString))) + Format(itemPrice, "$#####0.00") + vbCr
 
                 Descrip = Descrip + "331100000650310" + Mid(ItemForm.DescripT.Text, 1, 30) + vbCr
                 Descrip = Descrip + "321100000750310" + ItemForm.Vend_id + vbCr
@@ -78,10 +78,10 @@ Public Class DATAMAX
                 'MLA
                 Descrip = Descrip + "T 5 0 90 5 UNIT PRICE" + vbCrLf
                 Descrip = Descrip + "T 5 0 340 5 YOU PAY" + vbCrLf
-                Descrip = Descrip + "T Impact14.cpf 0 110 25 " + Format(up, "$#####0.00") + vbCrLf
-                Descrip = Descrip + "T 5 0 50 75 " + Space(CInt((20 - Microsoft.VisualBasic.Len(unitprice)) / 2)) + unitprice + vbCrLf
+                Descrip = Descrip + "T Impact14.cpf 0 110 25 " + Format(unitPrice, "$#####0.00") + vbCrLf
+                Descrip = Descrip + "T 5 0 50 75 " + Space(CInt((20 - Microsoft.VisualBasic.Len(unitLabel)) / 2)) + unitLabel + vbCrLf
 
-                Descrip = Descrip + "T Impact24.cpf 0 230 25 " + Space(Math.Max(0, 10 - Len((qty).ToString))) + Format(qty, "$#####0.00") + vbCrLf
+                Descrip = Descrip + "T Impact24.cpf 0 230 25 " + Space(Math.Max(0, 10 - Len((itemPrice).ToString))) + Format(itemPrice, "$#####0.00") + vbCrLf
 
                 Descrip = Descrip + "T 7 2 50 100 " + Mid(ItemForm.DescripT.Text, 1, 30) + vbCrLf
                 Descrip = Descrip + "T 5 0 50 150 " + ItemForm.Vend_id + vbCrLf
@@ -91,7 +91,7 @@ Public Class DATAMAX
                 GoTo linout
             Case 4
                 Descrip = Descrip + "321100000140240UNIT PRICE" + vbCr
-                Descrip = Descrip + "332103000350290" + Format(qty, "$#####0.00") + vbCr
+                Descrip = Descrip + "332103000350290" + Format(itemPrice, "$#####0.00") + vbCr
                 Descrip = Descrip + "321100000500230" + ItemForm.Label50.Text + vbCr
                 Descrip = Descrip + "321100000550285" + Mid(ItemForm.DescripT.Text, 1, 30) + vbCr
                 Descrip = Descrip + "3B0002000900280" + Trim(ItemForm.TextBox1.Text) + vbCr

@@ -21,13 +21,13 @@ Public Class OCOM
         Dim txtPrint As String = ""
         Dim txt1 As String = ""
         Dim txt2 As String = ""
-        Dim MKUP As Double
-        Dim Price As Double
-        Dim vname As String = ""
-        ' Val gives 0 for empty text, so an empty or zero TextBox2 makes MKUP infinity or NaN
+        Dim itemPrice As Double
+        Dim unitPrice As Double
+        Dim unitLabel As String = ""
+        ' Val gives 0 for empty text, so an empty or zero TextBox2 makes itemPrice infinity or NaN
         ' through Double division instead of raising an error.
-        MKUP = Val(ItemForm.TextBox7.Text) / Val(ItemForm.TextBox2.Text)
-        Price = ItemForm.UnitPriceC(MKUP, Val(ItemForm.TextBox24.Text), Trim(ItemForm.ComboBox4.Text & ""), vname)
+        itemPrice = Val(ItemForm.TextBox7.Text) / Val(ItemForm.TextBox2.Text)
+        unitPrice = ItemForm.UnitPriceC(itemPrice, Val(ItemForm.TextBox24.Text), Trim(ItemForm.ComboBox4.Text & ""), unitLabel)
 
         txtPrint = Left(ItemForm.DescripT.Text, 25)
         If Len(txtPrint) > 13 Then
@@ -60,11 +60,11 @@ Public Class OCOM
             Case 1
                 txtPrint = txtPrint & "T 0 1 202 27 " & Trim(ItemForm.TextBox14.Text) & vbCrLf
                 txtPrint = txtPrint & "T 0 2 20 7 Unit Price" & vbCrLf
-                txtPrint = txtPrint & "T Ari20Bpt.cpf 0 3 34 " & Format(Price, "#####0.00") & vbCrLf
-                txtPrint = txtPrint & "T Ari08pt.cpf 0 1 95 " & vname & vbCrLf
+                txtPrint = txtPrint & "T Ari20Bpt.cpf 0 3 34 " & Format(unitPrice, "#####0.00") & vbCrLf
+                txtPrint = txtPrint & "T Ari08pt.cpf 0 1 95 " & unitLabel & vbCrLf
                 txtPrint = txtPrint & "T 0 2 19 137 " & Trim(ItemForm.Label46.Text) & vbCrLf
                 txtPrint = txtPrint & "T 0 2 416 10 RETAIL PRICE" & vbCrLf
-                txtPrint = txtPrint & "T Ari24Bpt.cpf 0 370 42 " & Format(MKUP, "#####0.00") & vbCrLf
+                txtPrint = txtPrint & "T Ari24Bpt.cpf 0 370 42 " & Format(itemPrice, "#####0.00") & vbCrLf
 
                 txtPrint = txtPrint & "T Ari08pt.cpf 0 439 116 " & Trim(ItemForm.TextBox24.Text) & " " & Trim(ItemForm.ComboBox4.Text) & vbCrLf
                 txtPrint = txtPrint & "T Ari09Bpt.cpf 0 144 56 " & txt1 & vbCrLf
@@ -79,7 +79,7 @@ Public Class OCOM
                 txtPrint = txtPrint & "T Ari09Bpt.cpf 0 3 60  " & txt2 & vbCrLf
                 txtPrint = txtPrint & "T 0 2 19 137 " & Trim(ItemForm.Label46.Text) & vbCrLf
                 txtPrint = txtPrint & "T 0 2 416 10 RETAIL PRICE" & vbCrLf
-                txtPrint = txtPrint & "T Ari24Bpt.cpf 0 370 42 " & Format(MKUP, "#####0.00") & vbCrLf
+                txtPrint = txtPrint & "T Ari24Bpt.cpf 0 370 42 " & Format(itemPrice, "#####0.00") & vbCrLf
                 txtPrint = txtPrint & "T Ari08pt.cpf 0 439 116 " & Trim(ItemForm.TextBox24.Text) & " " & Trim(ItemForm.ComboBox4.Text) & vbCrLf
                 txtPrint = txtPrint & "BT 0 1 0" & vbCrLf
                 txtPrint = txtPrint & "B UPCA 2 1 40 128 121 " & Trim(ItemForm.TextBox1.Text) & vbCrLf
@@ -87,13 +87,13 @@ Public Class OCOM
             Case 3
                 txtPrint = txtPrint & "T 5 0 90 5 UNIT PRICE" & vbCrLf
                 txtPrint = txtPrint & "T 5 0 340 5 YOU PAY" & vbCrLf
-                txtPrint = txtPrint & "T Impact14.cpf 0 110 25 " & Format(Price, "$#####0.00") & vbCrLf
-                ' Centres vname in 20 characters. CInt rounds half to even, so 7 characters get 6
+                txtPrint = txtPrint & "T Impact14.cpf 0 110 25 " & Format(unitPrice, "$#####0.00") & vbCrLf
+                ' Centres unitLabel in 20 characters. CInt rounds half to even, so 7 characters get 6
                 ' spaces and 5 characters get 8.
-                txtPrint = txtPrint & "T 5 0 50 75 " & Microsoft.VisualBasic.Space(Math.Max(0, CInt((20 - Len(vname)) / 2))) & vname & vbCrLf
-                ' Padding counts MKUP.ToString, not the formatted text: 2.5 gives 7 spaces before
+                txtPrint = txtPrint & "T 5 0 50 75 " & Microsoft.VisualBasic.Space(Math.Max(0, CInt((20 - Len(unitLabel)) / 2))) & unitLabel & vbCrLf
+                ' Padding counts itemPrice.ToString, not the formatted text: 2.5 gives 7 spaces before
                 ' "$2.50".
-                txtPrint = txtPrint & "T Impact24.cpf 0 230 25 " & Microsoft.VisualBasic.Space(Math.Max(0, 10 - Len(MKUP.ToString))) & Format(MKUP, "$#####0.00") & vbCrLf
+                txtPrint = txtPrint & "T Impact24.cpf 0 230 25 " & Microsoft.VisualBasic.Space(Math.Max(0, 10 - Len(itemPrice.ToString))) & Format(itemPrice, "$#####0.00") & vbCrLf
                 txtPrint = txtPrint & "T 7 2 50 100 " & Mid(ItemForm.DescripT.Text, 1, 30) & vbCrLf
 
                 txtPrint = txtPrint & "T 5 0 50 150 " & ItemForm.Vend_id & vbCrLf
