@@ -461,24 +461,24 @@ Partial Public Class Maintenance
         writestream.Close()
     End Sub
     Public Sub BluetoothC(ByVal Label As String)
-        Dim blute As BluetoothClient = Nothing
+        Dim link As BluetoothClient = Nothing
         Try
 
-            Dim mybluradio As BluetoothRadio = BluetoothRadio.PrimaryRadio
+            Dim radio As BluetoothRadio = BluetoothRadio.PrimaryRadio
             ' If the primary radio is powered off, it is switched to Connectable before a client
             ' is made. The check below makes sure a client exists on both branches.
-            If mybluradio IsNot Nothing AndAlso mybluradio.Mode = RadioMode.PowerOff Then
+            If radio IsNot Nothing AndAlso radio.Mode = RadioMode.PowerOff Then
                 BluetoothRadio.PrimaryRadio.Mode = RadioMode.Connectable
             Else
-                blute = New BluetoothClient
+                link = New BluetoothClient
             End If
-            If blute Is Nothing Then blute = New BluetoothClient
+            If link Is Nothing Then link = New BluetoothClient
             Dim addr As BluetoothAddress = BluetoothAddress.Parse(PrinterSel.MAC_IP)
             ' The printer is reached through the serial port profile on channel 1, and
             ' PrinterSel.MAC_IP must parse as a Bluetooth address.
             Dim ep As New BluetoothEndPoint(addr, BluetoothService.SerialPort, 1)
-            blute.Connect(ep)
-            Dim strm As NetworkStream = blute.GetStream
+            link.Connect(ep)
+            Dim strm As NetworkStream = link.GetStream
             ' As with the network path, only ASCII characters arrive unchanged. Anything else is
             ' sent as "?".
             Dim buffer() As Byte = ASCIIEncoding.ASCII.GetBytes(Label)
@@ -488,11 +488,11 @@ Partial Public Class Maintenance
             ' which gives the link time to pass the written bytes on.
             System.Threading.Thread.Sleep(100)
             strm.Close()
-            blute.Close()
-            blute.Dispose()
+            link.Close()
+            link.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message)
-            If blute IsNot Nothing Then blute.Dispose()
+            If link IsNot Nothing Then link.Dispose()
         End Try
     End Sub
 End Class

@@ -353,14 +353,14 @@ Partial Public Class Maintenance
     ''' is selected.
     ''' </summary>
     Private Sub ComboBox4_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox4.GotFocus
-        cbstr = -2
+        heldIndex = -2
     End Sub
 	
 	Private Sub ComboBox4_KeyDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles ComboBox4.KeyDown
 		' Only PageUp records an index. From then on, until focus returns here, a selection change
 		' is put back to the recorded index and marks the record changed; without PageUp, changes
 		' are neither reverted nor mark it changed.
-		If eventArgs.KeyCode = Keys.PageUp Then cbstr = ComboBox4.SelectedIndex
+		If eventArgs.KeyCode = Keys.PageUp Then heldIndex = ComboBox4.SelectedIndex
 		' The fixed 26 is passed where the other fields pass their own TabIndex, so changing this
 		' combo's TabIndex does not change what Keycode receives.
 		Keycode(eventArgs.KeyCode, 26)
@@ -369,13 +369,13 @@ Partial Public Class Maintenance
 	Private Sub ComboBox4_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles ComboBox4.SelectedIndexChanged
 		Dim ex As Exception
 		If isload Then Exit Sub
-		If cbstr > -2 Then
+		If heldIndex > -2 Then
 			Try 
 				
 				' Setting SelectedIndex raises this event again; that second pass assigns the same
 				' index, which raises no further event. An out-of-range index is swallowed by the
 				' Catch and leaves Save as it was.
-				ComboBox4.SelectedIndex = cbstr
+				ComboBox4.SelectedIndex = heldIndex
 				Save.Enabled = True
 				
 			Catch ex

@@ -212,18 +212,18 @@ Partial Public Class Maintenance
             Try
                 Conn.Open()
                 ' Ids and names are refilled in the same loop so that their positions stay paired.
-                normalmatrix.Clear()
+                departmentIds.Clear()
                 ComboBox2.SelectedIndex = -1
                 ComboBox2.Items.Clear()
                 ' Keeps SelectedIndexChanged on ComboBox2 inert until a combo next gets focus and
                 ' sets -2.
-                cbstr = -3
+                heldIndex = -3
 
                 comm.CommandText = "select id,description from Department   order by description asc "
                 reader = comm.ExecuteReader()
                 rowcounter = 0
                 While reader.Read
-                    normalmatrix.Add(reader.Item(0).ToString)
+                    departmentIds.Add(reader.Item(0).ToString)
                     selectstr = Trim(reader.Item(1).ToString)
                     ComboBox2.Items.Insert(rowcounter, selectstr)
                     rowcounter += 1
@@ -245,12 +245,12 @@ Partial Public Class Maintenance
         Call Me.Keycode(e.KeyCode, Me.TextBox14.TabIndex)
     End Sub
     Private Sub ComboBox2_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox2.GotFocus
-        cbstr = -2
+        heldIndex = -2
     End Sub
     Private Sub ComboBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ComboBox2.KeyDown
         ' PageUp would also move the list selection. Saving the current index first lets
         ' SelectedIndexChanged put it back, so the key only navigates.
-        If e.KeyCode = Keys.PageUp Then cbstr = ComboBox2.SelectedIndex
+        If e.KeyCode = Keys.PageUp Then heldIndex = ComboBox2.SelectedIndex
         ' This passes fixed position 4 instead of the TabIndex. Enter therefore leads to CheckBox1
         ' (5) and PageUp to TextBox2 (3).
         Call Me.Keycode(e.KeyCode, 4)
@@ -265,21 +265,21 @@ Partial Public Class Maintenance
     End Sub
 
     Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
-        If cbstr = -3 Then Exit Sub
+        If heldIndex = -3 Then Exit Sub
         ' No lookup happens without an item code or before any departments are loaded.
-        If Len(TextBox1.Text) = 0 Or normalmatrix.Count = 0 Then Exit Sub
-        If cbstr > -2 Then
-            ComboBox2.SelectedIndex = cbstr
+        If Len(TextBox1.Text) = 0 Or departmentIds.Count = 0 Then Exit Sub
+        If heldIndex > -2 Then
+            ComboBox2.SelectedIndex = heldIndex
             Try
                 ' Collection items are 1-based, so list position 0 maps to Item(1).
-                Label51.Text = normalmatrix.Item(cbstr + 1)
+                Label51.Text = departmentIds.Item(heldIndex + 1)
             Catch ex As Exception
             End Try
         Else
             Save.Enabled = True
             If Len(TextBox1.Text) = 0 Then savetrans = Label51.Text Else savetrans = -1
             If ComboBox2.SelectedIndex > -1 Then
-                Label51.Text = normalmatrix.Item(ComboBox2.SelectedIndex + 1)
+                Label51.Text = departmentIds.Item(ComboBox2.SelectedIndex + 1)
             End If
             Button2.Text = Trim(ComboBox2.Text)
             ' While an item is being loaded, only the department id and name are shown. The
@@ -298,7 +298,7 @@ Partial Public Class Maintenance
                         CheckBox1.Checked = True
                         ' This must be -2 here, or ComboBox3's handler would reset the index
                         ' assigned on the next line.
-                        cbstr = -2
+                        heldIndex = -2
                         ' CheckBox1 is checked first, and its handler sets ComboBox3 to index 0.
                         ' This line then overwrites that with the department's level, so this
                         ' order matters. Level 3 gives index 2.
@@ -370,7 +370,7 @@ Partial Public Class Maintenance
         If Len(TextBox1.Text) = 0 Then Exit Sub
         Save.Enabled = True
         ' Lets ComboBox3 accept the assignment below instead of snapping back to a saved index.
-        cbstr = -2
+        heldIndex = -2
         If CheckBox1.Checked = True Then
             ComboBox3.Visible = True
             ' Checking the tax box defaults to the first level; unchecking clears the level.
@@ -411,14 +411,14 @@ Partial Public Class Maintenance
     End Function
 
     Private Sub ComboBox3_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox3.GotFocus
-        cbstr = -2
+        heldIndex = -2
     End Sub
     Private Sub ComboBox3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ComboBox3.KeyDown
-        If e.KeyCode = Keys.PageUp Then cbstr = ComboBox3.SelectedIndex
+        If e.KeyCode = Keys.PageUp Then heldIndex = ComboBox3.SelectedIndex
         Call Me.Keycode(e.KeyCode, Me.ComboBox3.TabIndex)
     End Sub
     Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox3.SelectedIndexChanged
-        If cbstr > -2 Then ComboBox3.SelectedIndex = cbstr
+        If heldIndex > -2 Then ComboBox3.SelectedIndex = heldIndex
     End Sub
     Private Sub Spooler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spooler.Click
         Using Conn As New SqlConnection(ServerConnection)
@@ -464,7 +464,7 @@ Partial Public Class Maintenance
         ComboBox2.Visible = True
         ' GotFocus on ComboBox2 replaces this with -2 right away, so a choice made in the reopened
         ' list is accepted.
-        cbstr = -1
+        heldIndex = -1
         ComboBox2.Focus()
         Cursor.Current = Cursors.Default
     End Sub

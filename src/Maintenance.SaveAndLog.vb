@@ -376,10 +376,10 @@ Partial Public Class Maintenance
                         TextBox24.Text = scom(2)
                         ' getIndex returns -1 when no entry matches, which leaves the combo box
                         ' with no selection.
-                        cbstr = getIndex(ComboBox4, scom(3))
-                        ComboBox4.SelectedIndex = cbstr
-                        cbstr = getIndex(ComboBox2, "Unknown")
-                        ComboBox2.SelectedIndex = cbstr
+                        heldIndex = getIndex(ComboBox4, scom(3))
+                        ComboBox4.SelectedIndex = heldIndex
+                        heldIndex = getIndex(ComboBox2, "Unknown")
+                        ComboBox2.SelectedIndex = heldIndex
                         Save.Enabled = True
                         socket.Shutdown(Net.Sockets.SocketShutdown.Both)
                         socket.Close()

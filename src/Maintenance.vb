@@ -7,8 +7,8 @@ Partial Public Class Maintenance
         Dim j As Integer
         Dim k As Integer
         Dim strcode As String
-        Dim decode As String
-        Dim nextdep As Integer
+        Dim unpadded As String
+        Dim firstNonZero As Integer
 
         ' A blank entry leaves isload and last untouched.
         If Len(Trim(TextBox1.Text)) = 0 Then
@@ -58,21 +58,21 @@ Partial Public Class Maintenance
 
                     TextBox1.Text = strcode
                     '================================================================================
-                    nextdep = 1
+                    firstNonZero = 1
                     ' This strips leading zeros for the vendor-number match: "00012345" gives
-                    ' "12345". If every character is "0", nextdep stays 1 and the whole text is
+                    ' "12345". If every character is "0", firstNonZero stays 1 and the whole text is
                     ' used.
                     For j = 1 To Len(TextBox1.Text)
                         If Mid(TextBox1.Text, j, 1) <> "0" Then
-                            nextdep = j
+                            firstNonZero = j
                             Exit For
                         End If
                     Next
-                    decode = Mid(TextBox1.Text, nextdep)
+                    unpadded = Mid(TextBox1.Text, firstNonZero)
                     '=============================================================
                     cmd.CommandText = "select * from items  where (upc =@upc or VEND_NUM like @vend) and items.status<>3"
                     cmd.Parameters.AddWithValue("@upc", TextBox1.Text)
-                    cmd.Parameters.AddWithValue("@vend", "%" & decode)
+                    cmd.Parameters.AddWithValue("@vend", "%" & unpadded)
                 End If
                 newitem = False
                 Vend_id = ""
@@ -128,9 +128,9 @@ Partial Public Class Maintenance
                     If Val(reader.Item("TAX").ToString) > 0 Then
                         ComboBox3.Visible = True
                         CheckBox1.Checked = True
-                        cbstr = -2
+                        heldIndex = -2
                         ' TAX values start at 1 and the combo starts at 0, so TAX 1 selects the
-                        ' first entry. cbstr is set first, so it already holds -2 when
+                        ' first entry. heldIndex is set first, so it already holds -2 when
                         ' SelectedIndexChanged fires.
                         ComboBox3.SelectedIndex = CInt(reader.Item("TAX").ToString) - 1
                     Else
@@ -229,16 +229,16 @@ Partial Public Class Maintenance
                     Next
                     Me.ComboBox4.SelectedIndex = j
                     j = 0
-                    For k = 1 To normalmatrix.Count
-                        If normalmatrix(k).ToString = Trim(Me.IDIT.Text) Then
-                            Me.Label51.Text = normalmatrix(k).ToString
+                    For k = 1 To departmentIds.Count
+                        If departmentIds(k).ToString = Trim(Me.IDIT.Text) Then
+                            Me.Label51.Text = departmentIds(k).ToString
                             j = k
                             Exit For
                         End If
                     Next
                     ' Collection positions start at 1, so the combo index is one less, and a
-                    ' department that is not in normalmatrix clears the selection. ComboBox2 items
-                    ' and normalmatrix entries are treated as lined up by position, as the insert
+                    ' department that is not in departmentIds clears the selection. ComboBox2 items
+                    ' and departmentIds entries are treated as lined up by position, as the insert
                     ' branches also assume.
                     Me.ComboBox2.SelectedIndex = j - 1
                     Me.Button2.Text = Trim(ComboBox2.Text)
@@ -260,28 +260,28 @@ Partial Public Class Maintenance
                                 Exit Sub
                             End If
                             TextBox2.Text = "1"
-                            Dim frs As String
+                            Dim typedCode As String
                             cmd.Parameters.Clear()
                             ' A new row from this path gets an empty description, Size_It '0' and
-                            ' the first normalmatrix department. The Catch path inserts department
+                            ' the first departmentIds department. The Catch path inserts department
                             ' '0' and no Size_It.
                             cmd.CommandText = "insert items  (upc,depid,Description,Size_It) values(@upc,@depid,'','0')"
                             cmd.Parameters.AddWithValue("@upc", Trim(TextBox1.Text))
-                            cmd.Parameters.AddWithValue("@depid", CStr(normalmatrix(1)))
+                            cmd.Parameters.AddWithValue("@depid", CStr(departmentIds(1)))
                             cmd.ExecuteNonQuery()
                             Me.ComboBox2.SelectedIndex = 0
                             ' With TypeApp 10, SearchProd fills the fields. If it yields no
-                            ' description, the barcode is restored from frs and the user is sent
+                            ' description, the barcode is restored from typedCode and the user is sent
                             ' to the description box.
                             If TypeApp = 10 Then
-                                frs = TextBox1.Text
+                                typedCode = TextBox1.Text
                                 SearchProd(TextBox1.Text)
                                 If Len(Trim(Me.DescripT.Text)) > 0 Then
                                     Me.Button2.Text = Trim(ComboBox2.Text)
-                                    Me.Label51.Text = CStr(normalmatrix(ComboBox2.SelectedIndex + 1))
+                                    Me.Label51.Text = CStr(departmentIds(ComboBox2.SelectedIndex + 1))
                                     Me.TextBox14.Focus()
                                 Else
-                                    TextBox1.Text = frs
+                                    TextBox1.Text = typedCode
                                     TextBox2.Text = "1"
                                     Me.DescripT.Focus()
                                 End If
@@ -330,16 +330,16 @@ Partial Public Class Maintenance
                         End Try
                         Me.ComboBox2.SelectedIndex = 0
                         If TypeApp = 10 Then
-                            Dim frs As String
-                            frs = TextBox1.Text
+                            Dim typedCode As String
+                            typedCode = TextBox1.Text
                             SearchProd(TextBox1.Text)
                             If Len(Trim(Me.DescripT.Text)) > 0 Then
                                 Me.Button2.Text = Trim(ComboBox2.Text)
-                                Me.Label51.Text = CStr(normalmatrix(ComboBox2.SelectedIndex + 1))
+                                Me.Label51.Text = CStr(departmentIds(ComboBox2.SelectedIndex + 1))
                                 Me.TextBox14.Focus()
                             Else
                                 Windows.Forms.Cursor.Current = Cursors.Default
-                                TextBox1.Text = frs
+                                TextBox1.Text = typedCode
                                 TextBox2.Text = "1"
                                 Me.DescripT.Focus()
                             End If
@@ -365,13 +365,13 @@ Partial Public Class Maintenance
     ''' Opens SelectBox with items whose description starts with the given text and whose status is
     ''' at least 0, sorted by description. Returns the picked UPC, or "" when nothing is picked.
     ''' </summary>
-    Function GetUpc(ByVal decript As String) As String
+    Function GetUpc(ByVal descriptionStart As String) As String
         GetUpc = ""
         ' Cleared first so a pick from an earlier dialog is not returned again.
         Main.ResultStr = ""
         ' Single quotes are doubled so a description containing one stays inside the string
         ' literal.
-        SelectBox.sqlres = "select UPC,items.DESCRIPTION ,PRICE,WEIGHT,department.Description as depname from items  inner join department on department.ID=items.DepID  where items.Description like '" & Replace(decript, "'", "''") & "%' and items.status>=0 order by items.description asc"
+        SelectBox.sqlres = "select UPC,items.DESCRIPTION ,PRICE,WEIGHT,department.Description as depname from items  inner join department on department.ID=items.DepID  where items.Description like '" & Replace(descriptionStart, "'", "''") & "%' and items.status>=0 order by items.description asc"
         SelectBox.Field(0) = "UPC"
         SelectBox.LField(0) = 80
         SelectBox.Field(1) = "DESCRIPTION"
@@ -389,7 +389,7 @@ Partial Public Class Maintenance
     End Function
     Private Sub Maintenance_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         fecha = GetDate()
-        normalmatrix = New Collection
+        departmentIds = New Collection
         Clear()
         LoadDepart()
         ToolBar1_ButtonClick(ToolBar1, New ToolBarButtonClickEventArgs(Tool1))
@@ -422,7 +422,7 @@ Partial Public Class Maintenance
         For Each check As CheckBox In New CheckBox() {CheckBox1, CheckBox2, CheckBox3, CheckBox4, CheckBox5, CheckBox6, CheckBox7, CheckBox8, CheckBox9}
             check.Checked = False
         Next
-        cbstr = -2
+        heldIndex = -2
         ComboBox3.SelectedIndex = -1
         ComboBox3.Visible = False
         ComboBox4.SelectedIndex = -1
@@ -437,7 +437,7 @@ Partial Public Class Maintenance
     End Sub
 #Region "Private Variables"
     Private wasscanned As Boolean
-    Private cbstr As Integer
+    Private heldIndex As Integer
     ''' <summary>
     ''' Kept as a field so the Catch block can close it after a failure inside the Try.
     ''' </summary>
@@ -445,7 +445,7 @@ Partial Public Class Maintenance
     ''' <summary>
     ''' A VB Collection, so positions start at 1.
     ''' </summary>
-    Private normalmatrix As Collection
+    Private departmentIds As Collection
     Private newitem As Boolean
     Private isload As Boolean
     ''' <summary>

@@ -96,8 +96,8 @@ Public Class RecInfoV
                 Loop
                 rdsql.Close()
                 cnsql.Close()
-            Catch sex As Exception
-                MsgBox(sex.Message)
+            Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
         End Using
     End Sub
@@ -141,8 +141,8 @@ Public Class RecInfoV
                 If ComboBox2.Items.Count > 0 Then
                     ComboBox2.SelectedIndex = 0
                 End If
-            Catch sex As Exception
-                MsgBox(sex.Message)
+            Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
         End Using
     End Sub
