@@ -11,7 +11,6 @@ Partial Public Class Maintenance
         Dim sqlConn As SqlConnection
         Dim com As SqlCommand
         Dim e As Exception
-        Dim scom() As String
 
         ' Codes of five characters or fewer are rejected silently, before any message or database
         ' work.
@@ -32,8 +31,7 @@ Partial Public Class Maintenance
 
         ' Each of the four values is followed by "*", even when empty: "2", "5", "" and "1" give
         ' "2*5**1*".
-        scom = {TextBox34.Text, "*", TextBox35.Text, "*", TextBox25.Text, "*", TextBox36.Text, "*"}
-        Buy1 = String.Concat(scom)
+        Buy1 = TextBox34.Text & "*" & TextBox35.Text & "*" & TextBox25.Text & "*" & TextBox36.Text & "*"
 
         sqlConn = New SqlConnection(ServerConnection)
         Try
@@ -77,14 +75,13 @@ Partial Public Class Maintenance
 
             ' LST_MODIF is M/D/YYYY text from the server clock. Casting to char(2) pads one-digit
             ' parts with a trailing space, so month 3 becomes "3 ".
-            scom = {SqlCommand, ",NP_Special = " & Val(TextBox3.Text), ",Special_Price = " & _
-                            Val(TextBox4.Text), _
-            ",DEPOSIT = " & Val(TextBox11.Text), _
-            ",NP_MGR = " & Val(TextBox6.Text), ",MGR_PRICE = " & Val(TextBox5.Text), _
+            SqlCommand = SqlCommand & ",NP_Special = " & Val(TextBox3.Text) & ",Special_Price = " & _
+                            Val(TextBox4.Text) & _
+            ",DEPOSIT = " & Val(TextBox11.Text) & _
+            ",NP_MGR = " & Val(TextBox6.Text) & ",MGR_PRICE = " & Val(TextBox5.Text) & _
            ",LST_MODIF = cast(MONTH( GETDATE()) as char(2)) + '/' + cast(DAY( GETDATE()) as char(2))+ '/' + cast(YEAR( GETDATE()) as char(4))," & _
             "WHO_LST_MD = @userid,DepID = @depid" & _
-            ",case_SIZE = @casesize"}
-            SqlCommand = String.Concat(scom)
+            ",case_SIZE = @casesize"
             com.Parameters.AddWithValue("@userid", If(Main.USERID, ""))
             com.Parameters.AddWithValue("@depid", Label51.Text)
             com.Parameters.AddWithValue("@casesize", ComboBox4.Text)
@@ -100,24 +97,22 @@ Partial Public Class Maintenance
 
             ' A checked box is True (-1) in VB, so multiplying by -1 stores '1' for checked and
             ' '0' for unchecked.
-            scom = {SqlCommand, ",ebt='" & CheckBox2.Checked * -1, _
-             "',Weight='" & CheckBox3.Checked * -1, _
-             "',Wic = '" & CheckBox4.Checked * -1, _
-             "',SENDISC = '" & CheckBox5.Checked * -1, _
-             "',counted = '" & CheckBox6.Checked * -1, _
-             "',flagdisc = '" & CheckBox7.Checked * -1, _
-             "',FULLSPEC = '" & CheckBox8.Checked * -1, _
-             "',WicVou = '" & CheckBox9.Checked * -1, _
-             "',buy1 = @buy1", _
-             ", Aisle = @aisle", _
-             ",shelf_loc = @shelfloc", _
-             ",stock_loc = @stockloc", _
-             ",Floor = " & Val(TextBox18.Text).ToString, _
-              ",Stock = " & Val(TextBox19.Text).ToString, _
-               ",Qty_Min = " & Val(TextBox21.Text).ToString, _
-                ",Qty_Max = " & Val(TextBox22.Text).ToString}
-
-            SqlCommand = String.Concat(scom)
+            SqlCommand = SqlCommand & ",ebt='" & CheckBox2.Checked * -1 & _
+             "',Weight='" & CheckBox3.Checked * -1 & _
+             "',Wic = '" & CheckBox4.Checked * -1 & _
+             "',SENDISC = '" & CheckBox5.Checked * -1 & _
+             "',counted = '" & CheckBox6.Checked * -1 & _
+             "',flagdisc = '" & CheckBox7.Checked * -1 & _
+             "',FULLSPEC = '" & CheckBox8.Checked * -1 & _
+             "',WicVou = '" & CheckBox9.Checked * -1 & _
+             "',buy1 = @buy1" & _
+             ", Aisle = @aisle" & _
+             ",shelf_loc = @shelfloc" & _
+             ",stock_loc = @stockloc" & _
+             ",Floor = " & Val(TextBox18.Text).ToString & _
+              ",Stock = " & Val(TextBox19.Text).ToString & _
+               ",Qty_Min = " & Val(TextBox21.Text).ToString & _
+                ",Qty_Max = " & Val(TextBox22.Text).ToString
             com.Parameters.AddWithValue("@buy1", Buy1)
             com.Parameters.AddWithValue("@aisle", TextBox10.Text)
             com.Parameters.AddWithValue("@shelfloc", TextBox12.Text)
@@ -135,10 +130,8 @@ Partial Public Class Maintenance
                 ' update.
                 If savetrans <> Val(Label51.Text) Then
 
-                    scom = {"update TransDetail set  depid = @depid", " where upc  = @upc", _
-                    " and depid = '", savetrans, "'"}
-
-                    SqlCommand = String.Concat(scom)
+                    SqlCommand = "update TransDetail set  depid = @depid" & " where upc  = @upc" & _
+                    " and depid = '" & savetrans & "'"
                     com.CommandText = SqlCommand
                     com.ExecuteNonQuery()
                 End If
