@@ -367,7 +367,6 @@ Partial Public Class Maintenance
 	End Sub
 	
 	Private Sub ComboBox4_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles ComboBox4.SelectedIndexChanged
-		Dim ex As Exception
 		If isload Then Exit Sub
 		If heldIndex > -2 Then
 			Try 
@@ -378,7 +377,7 @@ Partial Public Class Maintenance
 				ComboBox4.SelectedIndex = heldIndex
 				Save.Enabled = True
 				
-			Catch ex
+			Catch ex As Exception
 			End Try
 		End If
 	End Sub

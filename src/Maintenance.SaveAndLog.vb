@@ -10,7 +10,6 @@ Partial Public Class Maintenance
         Dim SqlCommand As String
         Dim sqlConn As SqlConnection
         Dim com As SqlCommand
-        Dim e As Exception
 
         ' Codes of five characters or fewer are rejected silently, before any message or database
         ' work.
@@ -139,7 +138,7 @@ Partial Public Class Maintenance
                 savetrans = 0
             End If
 
-        Catch e
+        Catch e As Exception
             MsgBox(e.Message)
             exito = False
         End Try
