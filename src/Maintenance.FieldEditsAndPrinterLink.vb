@@ -420,8 +420,8 @@ Partial Public Class Maintenance
         ' These buffers hold 4051 bytes, indexes 0 to 4050. command is replaced by the encoded
         ' message before it is sent, so only returnData's size limits how much of the reply is
         ' read.
-        Dim command As Byte() = New [Byte](4050) {}
-        Dim returnData As Byte() = New [Byte](4050) {}
+        Dim command As Byte() = New Byte(4050) {}
+        Dim returnData As Byte() = New Byte(4050) {}
         Dim ascii As New ASCIIEncoding
         Dim hostadd As IPAddress
         Dim hostep As IPEndPoint

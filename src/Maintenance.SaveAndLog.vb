@@ -331,7 +331,7 @@ Partial Public Class Maintenance
         Dim datos As String
 
 
-        recv = New [Byte](4050) {}
+        recv = New Byte(4050) {}
 
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         Dim iPHostEntry As System.Net.IPHostEntry
